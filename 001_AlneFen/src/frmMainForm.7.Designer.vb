@@ -1,0 +1,55 @@
+Partial Class frmMainForm
+    Inherits DevExpress.XtraBars.Ribbon.RibbonForm
+
+    Friend WithEvents XSpaceLabel13 As xSpaceLabel
+    Friend WithEvents XSpaceLabel14 As xSpaceLabel
+    Friend WithEvents simulacija_datum As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents XSpaceLabel15 As xSpaceLabel
+    Friend WithEvents simulacija_ostatak As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents simulacija_uplata As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents simulacija_dug As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents simulacija_kamata As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents simulacija_glavnica As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents BandedGridColumn27 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn8 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents pb_uplata_nova As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents UplataGrid As DevExpress.XtraGrid.GridControl
+    Friend WithEvents UplataView As DevExpress.XtraGrid.Views.BandedGrid.BandedGridView
+    Friend WithEvents GridBand6 As DevExpress.XtraGrid.Views.BandedGrid.GridBand
+    Friend WithEvents BandedGridColumn10 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn29 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents RepositoryItemTextEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents BandedGridColumn30 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents RepositoryItemDateEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents BandedGridColumn31 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents RepositoryItemCalcEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemCalcEdit
+    Friend WithEvents datum_obracuna_zakljucan As DevExpress.XtraEditors.CheckButton
+    Friend WithEvents simulacija_ostatak_postotak As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents BandedGridColumn28 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents GridBand5 As DevExpress.XtraGrid.Views.BandedGrid.GridBand
+    Friend WithEvents BandedGridColumn32 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn33 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn34 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn35 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents ObracunDug As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents ObracunUplata As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents pb_menu_rekalkuliraj As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pb_menu_obracun_edit As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pb_menu_obracun_preview As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pb_menu_obracun_ispis As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ExportPopUpMenu As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents pb_export_pdf As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pb_export_excel As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pb_export_rtf As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pb_export_html As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pb_rekalkuliraj As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents PanelControl3 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents PanelControl2 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents PanelUplata As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents PanelControl4 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents StandaloneBarDockControl3 As DevExpress.XtraBars.StandaloneBarDockControl
+    Friend WithEvents MenuUplata As DevExpress.XtraBars.Bar
+    Friend WithEvents pb_uplata_otvori As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pb_uplata_obrisi As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents PanelControl6 As DevExpress.XtraEditors.PanelControl
+End Class

@@ -1,0 +1,65 @@
+Partial Class frmMainForm
+    Inherits DevExpress.XtraBars.Ribbon.RibbonForm
+
+    Friend WithEvents PanelControl5 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents PanelControl7 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents PanelInfo As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents InfoPicture As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents pb_info_close As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents pb_update As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents pb_update_whatsnew As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents XSpaceLabel5 As AlneFen.xSpaceLabel
+    Friend WithEvents XSpaceLabel4 As AlneFen.xSpaceLabel
+    Friend WithEvents InfoVersion As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents InfoDateFrom As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents SmallImages As DevExpress.Utils.ImageCollection
+    Friend WithEvents pb_www As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pb_subscription As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents lblNotification As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents BandedGridColumn36 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents PictureEdit As DevExpress.XtraEditors.Repository.RepositoryItemPictureEdit
+    Friend WithEvents CalcEdit As DevExpress.XtraEditors.PopupContainerEdit
+    Friend WithEvents XtraTabPage3 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents CalcContainer As DevExpress.XtraEditors.PopupContainerControl
+    Friend WithEvents PictureEdit1 As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents CalcGrid As DevExpress.XtraGrid.GridControl
+    Friend WithEvents CalcView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GridColumn98 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn96 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn94 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemPictureEdit8 As DevExpress.XtraEditors.Repository.RepositoryItemPictureEdit
+    Friend WithEvents GridView8 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents chk_calc_broj As DevExpress.XtraEditors.CheckButton
+    Friend WithEvents chk_calc_iznos As DevExpress.XtraEditors.CheckButton
+    Friend WithEvents CalcIznosRate As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents CalcBrojRata As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents CalcLblIznosRate As AlneFen.xSpaceLabel
+    Friend WithEvents CalcLblBrojRata As AlneFen.xSpaceLabel
+    Friend WithEvents pb_calc_kalkuliraj As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents PanelControl8 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents CalcLblUkupnoTitle As AlneFen.xSpaceLabel
+    Friend WithEvents CalcLblUkupno As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents ZatvaranjeContainer As DevExpress.XtraEditors.PopupContainerControl
+    Friend WithEvents PictureEdit2 As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents RepositoryItemPopupContainerEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemPopupContainerEdit
+    Friend WithEvents ZatvaranjeGrid As DevExpress.XtraGrid.GridControl
+    Friend WithEvents ZatvaranjeView As DevExpress.XtraGrid.Views.BandedGrid.BandedGridView
+    Friend WithEvents GridBand7 As DevExpress.XtraGrid.Views.BandedGrid.GridBand
+    Friend WithEvents BandedGridColumn37 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn40 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents AktivnoCheckedEdit As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents pb_zatvaranje_up As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents pb_zatvaranje_down As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents pb_zatvaranje_default As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BandedGridColumn38 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn39 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents ToolTipController1 As DevExpress.Utils.ToolTipController
+    Friend WithEvents pb_zatvaranje As DevExpress.XtraEditors.PopupContainerEdit
+    Friend WithEvents PictureEdit3 As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents PictureEdit4 As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+    Private WithEvents ObracunGlavaTB As System.Data.DataTable
+    Private WithEvents ObracunStavkaTB As System.Data.DataTable
+
+End Class
