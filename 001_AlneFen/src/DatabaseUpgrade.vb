@@ -224,7 +224,7 @@ Friend Module DatabaseUpgrade
     Private Sub UpdateDatabaseVersion(ByVal Version As String)
         'updatejmo samo ako se zavrsila cijela tranasakcije za sve sto je zaduzeno
         Dim DbParams(0) As DatabaseLayerParameter
-        DbParams(0) = New DatabaseLayerParameter("@version", DatabaseLayerDBType.dbtype_varchar)
+        DbParams(0) = New DatabaseLayerParameter("@version", DatabaseLayerDBType.VARCHAR)
         DbParams(0).Value = Version
 
         'Vidimo da li je insert ili update potreban

@@ -36,7 +36,7 @@ Module Functions
 
         With License
             .ValidationKey = validationKey
-            .StorageMode = JalnoRoLicense.LicenseStorageMode.Registry
+            .StorageMode = JalnoRoLicense.LicenseStorageMode.ToRegistry
             .EvaluationLicense = "<EVALUATION_LICENSE>"
             .ApplicationName = "JalnoRo Software Interest"
             .ApplicationManufacturer = "JalnoRo Software"
@@ -86,7 +86,7 @@ Module Functions
         EditForm.TM.Common = Common
         EditForm.TM.PrimaryKeyValue = ID
         If Trim(ID) <> "" Then
-            EditForm.TM.Command(TransactionManager.CommandType.eEdit)
+            EditForm.TM.Command(TransactionManager.CommandType.Command_Select)
         Else
             AParams = New SortedList
             For i = 0 To ParamObject.Length - 1 Step 2
@@ -94,7 +94,7 @@ Module Functions
             Next
 
             EditForm.TM.DefaultValues = AParams
-            EditForm.TM.Command(TransactionManager.CommandType.eNew)
+            EditForm.TM.Command(TransactionManager.CommandType.Command_New)
         End If
 
         If ParentForm Is Nothing Then

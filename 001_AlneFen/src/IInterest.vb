@@ -36,7 +36,7 @@ Public Class IInterest
         'otvori DB
 
         Try
-            Common = New DatabaseLayer(DatabaseLayer.eDatabaseType.SQLClientCE)
+            Common = New DatabaseLayer(DatabaseLayer.eDatabaseType.SQLSERVERCE)
             Dim ckp As New DatabaseLayer.SQLClientCEConnectionProperties
             With ckp
                 .DataSource = Variables.DatabasePath

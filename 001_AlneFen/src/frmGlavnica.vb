@@ -27,7 +27,7 @@ Public Class frmGlavnica
     Private Sub Datum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Datum.LostFocus
         Try
             ' Only on a new entry, an empty interest date is filled from the document date.
-            If IsNew AndAlso Functions.Is_Nothing(Datum_kamate.DateTime) And Not Functions.Is_Nothing(Datum.DateTime) Then
+            If IsNew AndAlso JalnoRo.Functions.Is_Nothing(Datum_kamate.DateTime) And Not JalnoRo.Functions.Is_Nothing(Datum.DateTime) Then
                 Datum_kamate.DateTime = Datum.DateTime
             End If
         Catch ex As Exception

@@ -486,7 +486,7 @@ Partial Public Class frmMainForm
     End Sub
 
     Private Sub pb_www_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles pb_www.ItemClick
-        JalnoRoWebPage()
+        OpenWebPage()
     End Sub
 
     Private Sub pb_subscription_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles pb_subscription.ItemClick

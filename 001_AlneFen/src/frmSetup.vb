@@ -207,7 +207,7 @@ Public Class frmSetup
             prms(0) = New JalnoRo.Database.DatabaseLayerParameter("@country", JalnoRo.Database.Types.DatabaseLayerDBType.varchar)
             prms(0).Value = CStr(Me.Country.EditValue)
 
-            prms(1) = New JalnoRo.Database.DatabaseLayerParameter("@startup_passed", JalnoRo.Database.Types.DatabaseLayerDBType.bit)
+            prms(1) = New JalnoRo.Database.DatabaseLayerParameter("@startup_passed", JalnoRo.Database.Types.DatabaseLayerDBType.BOOLEAN)
             prms(1).Value = True
 
             Call Variables.Common.ExecuteSQL(sSQL, prms)
@@ -216,10 +216,10 @@ Public Class frmSetup
             ' point.
             sSQL = "UPDATE interest_config SET ispis_margin_top=@ispis_margin_top, ispis_margin_bottom=@ispis_margin_bottom"
             Dim prms1(1) As JalnoRo.Database.DatabaseLayerParameter
-            prms1(0) = New JalnoRo.Database.DatabaseLayerParameter("@ispis_margin_top", JalnoRo.Database.Types.DatabaseLayerDBType.decimalformat)
+            prms1(0) = New JalnoRo.Database.DatabaseLayerParameter("@ispis_margin_top", JalnoRo.Database.Types.DatabaseLayerDBType.NUMBER)
             prms1(0).Value = Me.MarginTop.Value
 
-            prms1(1) = New JalnoRo.Database.DatabaseLayerParameter("@ispis_margin_bottom", JalnoRo.Database.Types.DatabaseLayerDBType.decimalformat)
+            prms1(1) = New JalnoRo.Database.DatabaseLayerParameter("@ispis_margin_bottom", JalnoRo.Database.Types.DatabaseLayerDBType.NUMBER)
             prms1(1).Value = Me.MarginBottom.Value
             Call Variables.Common.ExecuteSQL(sSQL, prms1)
 
@@ -253,11 +253,11 @@ Public Class frmSetup
                 For Each KDS As DataRow In KAMATRecord.Rows
                     Dim KDParams(6) As JalnoRo.Database.DatabaseLayerParameter
                     KDParams(0) = New JalnoRo.Database.DatabaseLayerParameter("@datum", JalnoRo.Database.Types.DatabaseLayerDBType.datetime) : KDParams(0).Value = JalnoRo.Functions.Functions.DBNullDate(KDS("s_datum"))
-                    KDParams(1) = New JalnoRo.Database.DatabaseLayerParameter("@stopa", JalnoRo.Database.Types.DatabaseLayerDBType.decimalformat) : KDParams(1).Value = JalnoRo.Functions.Functions.DBNullLong(KDS("s_stopa"))
+                    KDParams(1) = New JalnoRo.Database.DatabaseLayerParameter("@stopa", JalnoRo.Database.Types.DatabaseLayerDBType.NUMBER) : KDParams(1).Value = JalnoRo.Functions.Functions.DBNullLong(KDS("s_stopa"))
                     KDParams(2) = New JalnoRo.Database.DatabaseLayerParameter("@oznaka", JalnoRo.Database.Types.DatabaseLayerDBType.varchar) : KDParams(2).Value = JalnoRo.Functions.Functions.DBNullStr(KDS("s_oznaka"))
                     KDParams(3) = New JalnoRo.Database.DatabaseLayerParameter("@tip", JalnoRo.Database.Types.DatabaseLayerDBType.varchar) : KDParams(3).Value = JalnoRo.Functions.Functions.DBNullStr(KDS("s_tip"))
-                    KDParams(4) = New JalnoRo.Database.DatabaseLayerParameter("@pripis", JalnoRo.Database.Types.DatabaseLayerDBType.decimalformat) : KDParams(4).Value = JalnoRo.Functions.Functions.DBNullLong(KDS("s_pripis"))
-                    KDParams(5) = New JalnoRo.Database.DatabaseLayerParameter("@kamata_glava_id", JalnoRo.Database.Types.DatabaseLayerDBType.decimalformat) : KDParams(5).Value = kHlp
+                    KDParams(4) = New JalnoRo.Database.DatabaseLayerParameter("@pripis", JalnoRo.Database.Types.DatabaseLayerDBType.NUMBER) : KDParams(4).Value = JalnoRo.Functions.Functions.DBNullLong(KDS("s_pripis"))
+                    KDParams(5) = New JalnoRo.Database.DatabaseLayerParameter("@kamata_glava_id", JalnoRo.Database.Types.DatabaseLayerDBType.NUMBER) : KDParams(5).Value = kHlp
                     KDParams(6) = New JalnoRo.Database.DatabaseLayerParameter("@guid", JalnoRo.Database.Types.DatabaseLayerDBType.varchar) : KDParams(6).Value = JalnoRo.Functions.Functions.DBNullStr(KDS("s_guid"))
                     Call Variables.Common.ExecuteSQL(sSQL2, KDParams)
                 Next

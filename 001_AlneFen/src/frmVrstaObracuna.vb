@@ -73,8 +73,8 @@ Public Class frmVrstaObracuna
             Dim sSQL As String = ""
 
             Dim params(1) As DatabaseLayerParameter
-            params(0) = New DatabaseLayerParameter("@id", Types.DatabaseLayerDBType.Int)
-            params(1) = New DatabaseLayerParameter("@naziv", Types.DatabaseLayerDBType.String)
+            params(0) = New DatabaseLayerParameter("@id", Types.DatabaseLayerDBType.NUMBER)
+            params(1) = New DatabaseLayerParameter("@naziv", Types.DatabaseLayerDBType.VARCHAR)
             params(1).Value = Naziv.Text
 
             If _ID = "" Then

@@ -101,9 +101,21 @@ Namespace DevExpress.Utils
         Inherits ToolTipItem
     End Class
 
+    Public Class SuperToolTipSetupArgs
+        Public ReadOnly Property Title As New ToolTipTitleItem
+        Public ReadOnly Property Contents As New ToolTipItem
+    End Class
+
     Public Class SuperToolTip
         Public ReadOnly Property Items As New List(Of ToolTipItem)
         Public Property AllowHtmlText As DefaultBoolean = DefaultBoolean.Default
+
+        ''' <summary>The tool tip of a title and its contents.</summary>
+        Public Sub Setup(ByVal args As SuperToolTipSetupArgs)
+            Items.Clear()
+            Items.Add(args.Title)
+            Items.Add(args.Contents)
+        End Sub
 
         ''' <summary>The tool tip as plain text: its items one a line.</summary>
         Public Overrides Function ToString() As String
@@ -113,7 +125,11 @@ Namespace DevExpress.Utils
 
     Public Class ToolTipController
         Inherits Component
+        Private ReadOnly Tips As New ToolTip
         Public Sub New()
+        End Sub
+        Public Sub SetSuperTip(ByVal control As Control, ByVal tip As SuperToolTip)
+            Tips.SetToolTip(control, If(tip Is Nothing, Nothing, tip.ToString))
         End Sub
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)

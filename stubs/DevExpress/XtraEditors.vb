@@ -77,6 +77,11 @@ Namespace DevExpress.XtraEditors.Controls
         Public Sub New(ByVal kind As ButtonPredefines)
             Me.Kind = kind
         End Sub
+        Public Sub New(ByVal kind As ButtonPredefines, ByVal caption As String, ByVal width As Integer, ByVal enabled As Boolean, ByVal visible As Boolean, ByVal isLeft As Boolean, ByVal imageLocation As ImageLocation, ByVal image As Image)
+            Me.Kind = kind
+            Me.Caption = caption
+            Me.Visible = visible
+        End Sub
     End Class
 
     Public Class EditorButtonCollection
@@ -108,6 +113,13 @@ Namespace DevExpress.XtraEditors.Controls
         Public Sub New(ByVal fieldName As String, ByVal caption As String, ByVal width As Integer)
             Me.New(fieldName, caption)
             Me.Width = width
+        End Sub
+        Public Sub New(ByVal fieldName As String, ByVal caption As String, ByVal width As Integer, ByVal formatType As FormatType, ByVal formatString As String, ByVal visible As Boolean, ByVal alignment As HorzAlignment)
+            Me.New(fieldName, caption, width)
+            Me.Visible = visible
+        End Sub
+        Public Sub New(ByVal fieldName As String, ByVal caption As String, ByVal width As Integer, ByVal formatType As FormatType, ByVal formatString As String, ByVal visible As Boolean, ByVal alignment As HorzAlignment, ByVal sortOrder As Data.ColumnSortOrder)
+            Me.New(fieldName, caption, width, formatType, formatString, visible, alignment)
         End Sub
     End Class
 
@@ -151,6 +163,8 @@ Namespace DevExpress.XtraEditors.Mask
         Public Property MaskType As MaskType
         Public Property UseMaskAsDisplayFormat As Boolean
         Public Property IgnoreMaskBlank As Boolean = True
+        Public Property PlaceHolder As Char = "_"c
+        Public Property ShowPlaceHolders As Boolean = True
     End Class
 End Namespace
 
@@ -174,6 +188,16 @@ Namespace DevExpress.XtraEditors.Repository
         Public ReadOnly Property DisplayFormat As New FormatInfo
         Public ReadOnly Property EditFormat As New FormatInfo
         Public ReadOnly Property Mask As New Mask.MaskProperties
+        Public Property AllowNullInput As DefaultBoolean = DefaultBoolean.Default
+
+        Public Property EditMask As String
+            Get
+                Return Mask.EditMask
+            End Get
+            Set(ByVal value As String)
+                Mask.EditMask = value
+            End Set
+        End Property
         Public Property NullText As String = ""
         Public Property NullDate As Object
         Public Property MaxLength As Integer
@@ -194,6 +218,7 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property ShowHeader As Boolean = True
         Public Property ShowFooter As Boolean = True
         Public Property DropDownRows As Integer = 7
+        Public Property PopupWidth As Integer
         Public Property DataSource As Object
         Public Property DisplayMember As String = ""
         Public Property ValueMember As String = ""
@@ -267,6 +292,8 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemRadioGroup
         Inherits RepositoryItem
+        ''' <summary>The number of columns the choices are laid out in.</summary>
+        Public Shadows Property Columns As Integer
     End Class
 
     Public Class RepositoryItemCollection
@@ -498,6 +525,15 @@ Namespace DevExpress.XtraEditors
         Public Overridable Sub SelectAll()
         End Sub
 
+        ''' <summary>Called once the editor is created.</summary>
+        Protected Overridable Sub OnLoaded()
+        End Sub
+
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
+            OnLoaded()
+        End Sub
+
         Public Overridable Sub ShowPopup()
         End Sub
 
@@ -583,6 +619,8 @@ Namespace DevExpress.XtraEditors
 
         Protected ReadOnly DropButton As New Button With {.Dock = DockStyle.Right, .Width = 20, .Text = "▾", .TabStop = False}
 
+        Public Event ButtonClick As ButtonPressedEventHandler
+
         Public Sub New()
             Me.New(New RepositoryItemButtonEdit)
         End Sub
@@ -591,7 +629,9 @@ Namespace DevExpress.XtraEditors
             MyBase.New(properties)
             Controls.Add(DropButton)
             AddHandler DropButton.Click, Sub()
-                                             If _Properties.Buttons.Count > 0 Then _Properties.RaiseButtonClick(Me, _Properties.Buttons(0))
+                                             Dim b = If(_Properties.Buttons.Count > 0, _Properties.Buttons(0), New EditorButton(ButtonPredefines.Combo))
+                                             _Properties.RaiseButtonClick(Me, b)
+                                             RaiseEvent ButtonClick(Me, New ButtonPressedEventArgs(b))
                                              ShowPopup()
                                          End Sub
         End Sub
@@ -848,6 +888,12 @@ Namespace DevExpress.XtraEditors
             Controls.Add(Panel)
         End Sub
 
+        Public Shadows ReadOnly Property Properties As RepositoryItemRadioGroup
+            Get
+                Return CType(_Properties, RepositoryItemRadioGroup)
+            End Get
+        End Property
+
         Private Sub BuildButtons()
             If _Shown = _Properties.Items.Count Then Return
             _Shown = _Properties.Items.Count
@@ -932,8 +978,25 @@ Namespace DevExpress.XtraEditors
     Public Class BaseListBoxControl
         Inherits ListBox
         Public ReadOnly Property Appearance As New AppearanceObject
-        Public Property BorderStyle As BorderStyles
+        Public Shadows Property BorderStyle As BorderStyles
         Public Property ImageList As Object
+
+        Public ReadOnly Property ItemCount As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+
+        Public Function GetItem(ByVal index As Integer) As Object
+            Return Items(index)
+        End Function
+
+        ''' <summary>The ValueMember of a bound item, or the item itself.</summary>
+        Public Function GetItemValue(ByVal index As Integer) As Object
+            Dim item = Items(index)
+            If ValueMember <> "" AndAlso TypeOf item Is DataRowView Then Return CType(item, DataRowView)(ValueMember)
+            Return item
+        End Function
     End Class
 
     Public Class ListBoxControl
