@@ -139,6 +139,11 @@ Namespace DevExpress.Utils
     ''' <summary>A list of images shown by index.</summary>
     Public Class ImageCollection
         Inherits Component
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public ReadOnly Property Images As New List(Of Image)
         Public Property ImageSize As New Size(16, 16)
         Public Property ImageStream As ImageCollectionStreamer

@@ -480,6 +480,11 @@ Namespace DevExpress.XtraBars
     ''' <summary>A context menu of its item links.</summary>
     Public Class PopupMenu
         Inherits Component
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Public Sub New()
         End Sub

@@ -939,6 +939,11 @@ Namespace DevExpress.XtraEditors
 
     Public Class PopupContainerControl
         Inherits Panel
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public Property PopupContainerProperties As RepositoryItemPopupContainerEdit
         Public Property OwnerEdit As PopupContainerEdit
     End Class
@@ -977,6 +982,11 @@ Namespace DevExpress.XtraEditors
 
     Public Class BaseListBoxControl
         Inherits ListBox
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public ReadOnly Property Appearance As New AppearanceObject
         Public Shadows Property BorderStyle As BorderStyles
         Public Property ImageList As Object
@@ -1010,6 +1020,11 @@ Namespace DevExpress.XtraEditors
     ''' <summary>A list whose items carry a check box; ItemCheck tells the new state.</summary>
     Public Class CheckedListBoxControl
         Inherits CheckedListBox
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Public ReadOnly Property Appearance As New AppearanceObject
         Public Property BorderStyle As BorderStyles

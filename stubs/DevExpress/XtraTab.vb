@@ -75,6 +75,11 @@ Namespace DevExpress.XtraTabbedMdi
     ''' <summary>Shows the MDI children of its parent as tabs; the stand-in leaves them as plain MDI windows.</summary>
     Public Class XtraTabbedMdiManager
         Inherits Component
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public Sub New()
         End Sub
         Public Sub New(ByVal container As IContainer)
