@@ -42,6 +42,7 @@ Public Class MainModuleTests
         Dim seen = FirstStart()
         Assert.Equal("frmStartInfoScreen", seen(0))
         Assert.Contains("frmRegister", seen)
+        Assert.DoesNotContain("frmErrorMessage", seen)
 
         Dim db As New DatabaseLayer(DatabaseLayer.eDatabaseType.SQLSERVERCE)
         db.Connect(New DatabaseLayer.SQLClientCEConnectionProperties With {.DataSource = IO.Path.Combine(DataFolder, "AlneFenData.sdf")})

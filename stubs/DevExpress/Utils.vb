@@ -46,9 +46,20 @@ Namespace DevExpress.Utils
         Public Function GetDisplayText(ByVal value As Object) As String
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return ""
             If FormatString <> "" AndAlso TypeOf value Is IFormattable Then
-                Return CType(value, IFormattable).ToString(FormatString, Nothing)
+                Dim f = NetFormat(FormatString)
+                ' An integer format ("d0") shows a decimal value rounded to a whole number.
+                If f.StartsWith("d", StringComparison.OrdinalIgnoreCase) AndAlso f.Length <= 3 AndAlso (TypeOf value Is Decimal OrElse TypeOf value Is Double) Then
+                    value = Convert.ToInt64(value)
+                End If
+                Return CType(value, IFormattable).ToString(f, Nothing)
             End If
             Return value.ToString
+        End Function
+
+        ''' <summary>A format string as ToString takes it: "{0:n2}" gives "n2".</summary>
+        Friend Shared Function NetFormat(ByVal format As String) As String
+            Dim m = Text.RegularExpressions.Regex.Match(format, "^\{0:(.*)\}$")
+            Return If(m.Success, m.Groups(1).Value, format)
         End Function
     End Class
 

@@ -711,7 +711,7 @@ Namespace DevExpress.XtraGrid
                     col.HeaderText = c.GetCaption()
                     col.Width = Math.Max(20, c.Width)
                     col.ReadOnly = c.OptionsColumn.ReadOnly OrElse Not c.OptionsColumn.AllowEdit OrElse (gv IsNot Nothing AndAlso Not gv.OptionsBehavior.Editable)
-                    If c.DisplayFormat.FormatString <> "" Then col.DefaultCellStyle.Format = c.DisplayFormat.FormatString
+                    If c.DisplayFormat.FormatString <> "" Then col.DefaultCellStyle.Format = FormatInfo.NetFormat(c.DisplayFormat.FormatString)
                     If c.DisplayFormat.FormatType = FormatType.Numeric AndAlso c.DisplayFormat.FormatString = "" Then col.DefaultCellStyle.Format = "N2"
                     If c.DisplayFormat.FormatType = FormatType.DateTime AndAlso c.DisplayFormat.FormatString = "" Then col.DefaultCellStyle.Format = "d"
                     Table.Columns.Add(col)
