@@ -57,4 +57,26 @@ Public Class MainModuleTests
         Assert.DoesNotContain("frmStartInfoScreen", FirstStart())
     End Sub
 
+    <Fact>
+    Public Sub MainFormOpensOnThePreparedDatabaseBehindTheLicenceCheck()
+        FirstStart()
+        ' What Initialize does once the licence check has passed, which no key passes here.
+        Dim seen As New List(Of String)
+        WithDialogs(Sub(f)
+                        seen.Add(f.GetType().Name)
+                        f.Close()
+                    End Sub, Sub()
+                                 AlneFen.Functions.SetCulture()
+                                 AlneFen.Functions.AppMainForm = New AlneFen.frmMainForm
+                                 AlneFen.Functions.AppMainForm.Initialize()
+                                 AlneFen.Functions.AppMainForm.Show()
+                                 Application.DoEvents()
+                             End Sub)
+        Dim main = AlneFen.Functions.AppMainForm
+        Assert.DoesNotContain("frmErrorMessage", seen)
+        Assert.True(main.PanelLista.Visible)
+        Assert.StartsWith("Interest", main.Text)
+        main.Close()
+    End Sub
+
 End Class

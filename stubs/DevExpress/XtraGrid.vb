@@ -150,8 +150,8 @@ Namespace DevExpress.XtraGrid.Columns
         End Sub
 
         ''' <summary>The sort expression of a DataView.</summary>
-        Friend Function SortExpression() As String
-            Return String.Join(",", Me.Where(Function(s) s.SortOrder <> ColumnSortOrder.None AndAlso s.Column IsNot Nothing).
+        Friend Function SortExpression(ByVal table As DataTable) As String
+            Return String.Join(",", Me.Where(Function(s) s.SortOrder <> ColumnSortOrder.None AndAlso s.Column IsNot Nothing AndAlso table.Columns.Contains(s.Column.FieldName)).
                                Select(Function(s) "[" & s.Column.FieldName & "]" & If(s.SortOrder = ColumnSortOrder.Descending, " DESC", "")))
         End Function
     End Class
@@ -728,7 +728,7 @@ Namespace DevExpress.XtraGrid
             End If
             If TypeOf source Is DataTable Then
                 Dim dv As New DataView(CType(source, DataTable))
-                If view IsNot Nothing Then dv.Sort = view.SortInfo.SortExpression()
+                If view IsNot Nothing Then dv.Sort = view.SortInfo.SortExpression(dv.Table)
                 Table.DataSource = dv
             Else
                 Table.DataSource = source
