@@ -57,6 +57,88 @@ Public Class MainModuleTests
         Assert.DoesNotContain("frmStartInfoScreen", FirstStart())
     End Sub
 
+    ''' <summary>The main form on the prepared database, as Initialize opens it once the licence check has passed.</summary>
+    Private Function OpenMainForm(ByVal seen As List(Of String)) As AlneFen.frmMainForm
+        FirstStart()
+        AlneFen.Functions.EvaluationLicense = False
+        WithDialogs(Sub(f)
+                        seen.Add(f.GetType().Name)
+                        f.Close()
+                    End Sub, Sub()
+                                 AlneFen.Functions.SetCulture()
+                                 AlneFen.Functions.AppMainForm = New AlneFen.frmMainForm
+                                 AlneFen.Functions.AppMainForm.Initialize()
+                                 AlneFen.Functions.AppMainForm.Show()
+                                 Application.DoEvents()
+                             End Sub)
+        Return AlneFen.Functions.AppMainForm
+    End Function
+
+    ''' <summary>Adds a rate table: 10% simple yearly from 1.1.2021, 12% from 1.7.2021.</summary>
+    Private Shared Function AddRateTable() As Object
+        Dim db = AlneFen.Variables.Common
+        db.ExecuteSQL("INSERT INTO interest_kamata_glava (naziv, imported) VALUES ('Zatezna', 0)")
+        Dim id = db.GetSingleValue("interest_kamata_glava", "id", "", "naziv='Zatezna'")
+        db.ExecuteSQL("INSERT INTO interest_kamata_stavka (kamata_glava_id, datum, stopa, oznaka, tip, pripis) VALUES (" & id & ", '2021-01-01 00:00:00', 10, 'G', 'J', 0)")
+        db.ExecuteSQL("INSERT INTO interest_kamata_stavka (kamata_glava_id, datum, stopa, oznaka, tip, pripis) VALUES (" & id & ", '2021-07-01 00:00:00', 12, 'G', 'J', 0)")
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub CalculationWithTwoPrincipalsAPaymentAndARateChangeIsSavedAndReopened()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        Dim rates = AddRateTable()
+        main.NewItem()
+        main.KamataGlava.EditValue = CLng(rates)
+        main.Naziv.EditValue = "Dužnik d.o.o."
+        main.Datum.DateTime = #12/31/2021#
+        main.simulacija_datum.DateTime = #12/31/2021#
+        For Each p In {New With {.Opis = "Račun 1", .Datum = #1/1/2021#, .Iznos = 1000D}, New With {.Opis = "Račun 2", .Datum = #4/1/2021#, .Iznos = 500D}}
+            WithDialogs(Sub(f)
+                            Dim g = CType(f, AlneFen.frmGlavnica)
+                            g.Opis.EditValue = p.Opis : g.Datum.DateTime = p.Datum : g.Datum_kamate.DateTime = p.Datum : g.Iznos.Value = p.Iznos
+                            g.pb_spremi.PerformClick()
+                        End Sub, Sub() main.pb_glavnica_nova.PerformClick())
+        Next
+        WithDialogs(Sub(f)
+                        Dim u = CType(f, AlneFen.frmUplata)
+                        u.Opis.EditValue = "Uplata" : u.Datum.DateTime = #9/30/2021# : u.Iznos.Value = 300D
+                        u.pb_spremi.PerformClick()
+                    End Sub, Sub() main.pb_uplata_nova.PerformClick())
+
+        ' Interest to 30.9.: Račun 1 49.59 (181 days at 10%) + 30.25 (92 days at 12%), Račun 2 12.47 + 15.12;
+        ' the payment closes that interest (107.43) and 192.57 of Račun 1. To 31.12.: 807.43 and 500 at 12%
+        ' for 92 days, 24.42 and 15.12.
+        Assert.Equal(1500D, CDec(main.ObracunGlavnica.EditValue))
+        Assert.Equal(146.97D, CDec(main.ObracunKamata.EditValue))
+        Assert.Equal(300D, CDec(main.ObracunUplata.EditValue))
+        Assert.Equal(1346.97D, CDec(main.ObracunDug.EditValue))
+
+        ' The calculation date is locked, so reopening keeps 31.12.2021 instead of today.
+        main.datum_obracuna_zakljucan.Checked = True
+        main.pb_obracun_spremi.PerformClick()
+        Assert.Equal(1, AlneFen.Variables.Common.GetRowCount("interest_obracun_glava"))
+        Assert.Equal(1346.97D, CDec(AlneFen.Variables.Common.GetSingleValue("interest_obracun_glava", "dug")))
+
+        ' Closed, listed, reopened and recalculated: the same figures.
+        WithDialogs(Sub(f)
+                        seen.Add(f.GetType().Name)
+                        f.Close()
+                    End Sub, Sub() main.pb_obracun_zatvori.PerformClick())
+        Assert.True(main.PanelLista.Visible)
+        Assert.Equal(1, main.KamataView.RowCount)
+        Assert.Equal("Dužnik d.o.o.", main.KamataView.GetDataRow(0)("naziv"))
+        main.KamataView.FocusedRowHandle = 0
+        main.KamataView.SelectRow(0)
+        main.OpenItem()
+        Assert.Equal(146.97D, CDec(main.ObracunKamata.EditValue))
+        main.pb_obracun_rekalkuliraj.PerformClick()
+        Assert.Equal(146.97D, CDec(main.ObracunKamata.EditValue))
+        Assert.Equal(1346.97D, CDec(main.ObracunDug.EditValue))
+        Assert.DoesNotContain("frmErrorMessage", seen)
+    End Sub
+
     <Fact>
     Public Sub MainFormOpensOnThePreparedDatabaseBehindTheLicenceCheck()
         FirstStart()

@@ -251,6 +251,23 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
+        ''' <summary>The rows as the grid binds them (sorted); a row handle is a position in it.</summary>
+        Private ReadOnly Property Rows As IList
+            Get
+                Return TryCast(GridControl?.BoundList, IList)
+            End Get
+        End Property
+
+        Private ReadOnly SelectedHandles As New SortedSet(Of Integer)
+        Private _FocusedHandle As Integer = InvalidRowHandle
+
+        Friend Sub OnSelectionChanged()
+            SelectedHandles.Clear()
+            For Each r As DataGridViewRow In Table.SelectedRows
+                SelectedHandles.Add(r.Index)
+            Next
+        End Sub
+
         ''' <summary>The grid shows the view again after a change of its columns or sorting.</summary>
         Friend Sub LayoutChanged()
             If GridControl IsNot Nothing AndAlso GridControl.MainView Is Me Then GridControl.ShowData()
@@ -259,7 +276,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public ReadOnly Property RowCount As Integer
             Get
-                Return If(Table Is Nothing, 0, Table.Rows.Count)
+                Return If(Rows Is Nothing, 0, Rows.Count)
             End Get
         End Property
 
@@ -279,12 +296,12 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Function GetDataRow(ByVal rowHandle As Integer) As DataRow
             If Not IsDataRow(rowHandle) Then Return Nothing
-            Return TryCast(Table.Rows(rowHandle).DataBoundItem, DataRowView)?.Row
+            Return TryCast(Rows(rowHandle), DataRowView)?.Row
         End Function
 
         Public Function GetRow(ByVal rowHandle As Integer) As Object
             If Not IsDataRow(rowHandle) Then Return Nothing
-            Return Table.Rows(rowHandle).DataBoundItem
+            Return Rows(rowHandle)
         End Function
 
         Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal fieldName As String) As Object
@@ -304,13 +321,14 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Property FocusedRowHandle As Integer
             Get
-                If Table Is Nothing OrElse Table.CurrentRow Is Nothing Then Return InvalidRowHandle
-                Return Table.CurrentRow.Index
+                If Table IsNot Nothing AndAlso Table.CurrentRow IsNot Nothing Then Return Table.CurrentRow.Index
+                Return If(IsDataRow(_FocusedHandle), _FocusedHandle, If(RowCount > 0, 0, InvalidRowHandle))
             End Get
             Set(ByVal value As Integer)
                 If Not IsDataRow(value) Then Return
+                _FocusedHandle = value
                 Dim col = If(Table.CurrentCell?.ColumnIndex, FirstVisibleColumnIndex())
-                If col >= 0 Then Table.CurrentCell = Table.Rows(value).Cells(col)
+                If col >= 0 AndAlso value < Table.Rows.Count Then Table.CurrentCell = Table.Rows(value).Cells(col)
                 OnFocusedRowMaybeChanged()
             End Set
         End Property
@@ -361,23 +379,26 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
+        ''' <summary>The selected rows, or the focused row when none is selected.</summary>
         Public Function GetSelectedRows() As Integer()
-            If Table Is Nothing Then Return New Integer() {}
-            Dim rows = Table.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index).OrderBy(Function(i) i).ToList()
-            If rows.Count = 0 AndAlso Table.CurrentRow IsNot Nothing Then rows.Add(Table.CurrentRow.Index)
-            Return rows.ToArray()
+            Dim picked = SelectedHandles.Where(AddressOf IsDataRow).ToList()
+            If picked.Count = 0 AndAlso IsDataRow(FocusedRowHandle) Then picked.Add(FocusedRowHandle)
+            Return picked.ToArray()
         End Function
 
         Public Sub ClearSelection()
             Table?.ClearSelection()
+            SelectedHandles.Clear()
         End Sub
 
         Public Sub SelectRow(ByVal rowHandle As Integer)
-            If IsDataRow(rowHandle) Then Table.Rows(rowHandle).Selected = True
+            If Not IsDataRow(rowHandle) Then Return
+            If rowHandle < Table.Rows.Count Then Table.Rows(rowHandle).Selected = True
+            SelectedHandles.Add(rowHandle)
         End Sub
 
         Public Sub MakeRowVisible(ByVal rowHandle As Integer, Optional ByVal invalidate As Boolean = False)
-            If IsDataRow(rowHandle) AndAlso Table.Rows(rowHandle).Visible Then Table.FirstDisplayedScrollingRowIndex = rowHandle
+            If rowHandle >= 0 AndAlso rowHandle < Table.Rows.Count AndAlso Table.Rows(rowHandle).Visible Then Table.FirstDisplayedScrollingRowIndex = rowHandle
         End Sub
 
         Public Sub DeleteRow(ByVal rowHandle As Integer)
@@ -395,7 +416,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Public Sub RefreshRow(ByVal rowHandle As Integer)
-            If IsDataRow(rowHandle) Then Table.InvalidateRow(rowHandle)
+            If rowHandle >= 0 AndAlso rowHandle < Table.Rows.Count Then Table.InvalidateRow(rowHandle)
         End Sub
 
         Public Function UpdateCurrentRow() As Boolean
@@ -626,6 +647,7 @@ Namespace DevExpress.XtraGrid
         Private _DataSource As Object
         Private _MainView As BaseView
 
+        Friend BoundList As Object
         Public ReadOnly Property ViewCollection As New ViewCollection
         Public ReadOnly Property RepositoryItems As New RepositoryItemCollection
         Public ReadOnly Property EmbeddedNavigator As New ControlNavigator
@@ -639,6 +661,7 @@ Namespace DevExpress.XtraGrid
             AddHandler Table.DoubleClick, Sub() _MainView?.RaiseDoubleClick()
             AddHandler Table.Click, Sub() _MainView?.RaiseClick()
             AddHandler Table.DataError, Sub(s, e) e.ThrowException = False
+            AddHandler Table.SelectionChanged, Sub() TryCast(_MainView, ColumnView)?.OnSelectionChanged()
         End Sub
 
         Public ReadOnly Property Views As ViewCollection
@@ -729,10 +752,11 @@ Namespace DevExpress.XtraGrid
             If TypeOf source Is DataTable Then
                 Dim dv As New DataView(CType(source, DataTable))
                 If view IsNot Nothing Then dv.Sort = view.SortInfo.SortExpression(dv.Table)
-                Table.DataSource = dv
+                BoundList = dv
             Else
-                Table.DataSource = source
+                BoundList = source
             End If
+            Table.DataSource = BoundList
             Table.ResumeLayout()
             view?.OnFocusedRowMaybeChanged()
         End Sub
