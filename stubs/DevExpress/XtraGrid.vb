@@ -662,6 +662,18 @@ Namespace DevExpress.XtraGrid
             AddHandler Table.Click, Sub() _MainView?.RaiseClick()
             AddHandler Table.DataError, Sub(s, e) e.ThrowException = False
             AddHandler Table.SelectionChanged, Sub() TryCast(_MainView, ColumnView)?.OnSelectionChanged()
+            AddHandler Table.CellFormatting, AddressOf FormatPicture
+        End Sub
+
+        ''' <summary>A picture column shows an image stored as bytes; anything else in it shows empty.</summary>
+        Private Sub FormatPicture(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+            If Not TypeOf Table.Columns(e.ColumnIndex) Is DataGridViewImageColumn Then Return
+            If TypeOf e.Value Is Byte() Then
+                e.Value = Image.FromStream(New IO.MemoryStream(CType(e.Value, Byte())))
+            ElseIf Not TypeOf e.Value Is Image Then
+                e.Value = Nothing
+            End If
+            e.FormattingApplied = True
         End Sub
 
         Public ReadOnly Property Views As ViewCollection
