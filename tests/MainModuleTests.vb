@@ -84,11 +84,8 @@ Public Class MainModuleTests
         Return id
     End Function
 
-    <Fact>
-    Public Sub CalculationWithTwoPrincipalsAPaymentAndARateChangeIsSavedAndReopened()
-        Dim seen As New List(Of String)
-        Dim main = OpenMainForm(seen)
-        Dim rates = AddRateTable()
+    ''' <summary>A new calculation as a user enters it: header, two principals and a payment through their dialogs.</summary>
+    Private Shared Sub EnterCalculation(ByVal main As AlneFen.frmMainForm, ByVal rates As Object)
         main.NewItem()
         main.KamataGlava.EditValue = CLng(rates)
         main.Naziv.EditValue = "Dužnik d.o.o."
@@ -106,6 +103,14 @@ Public Class MainModuleTests
                         u.Opis.EditValue = "Uplata" : u.Datum.DateTime = #9/30/2021# : u.Iznos.Value = 300D
                         u.pb_spremi.PerformClick()
                     End Sub, Sub() main.pb_uplata_nova.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub CalculationWithTwoPrincipalsAPaymentAndARateChangeIsSavedAndReopened()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        Dim rates = AddRateTable()
+        EnterCalculation(main, rates)
 
         ' Interest to 30.9.: Račun 1 49.59 (181 days at 10%) + 30.25 (92 days at 12%), Račun 2 12.47 + 15.12;
         ' the payment closes that interest (107.43) and 192.57 of Račun 1. To 31.12.: 807.43 and 500 at 12%
@@ -159,6 +164,40 @@ Public Class MainModuleTests
         Assert.True(main.PanelLista.Visible)
         Assert.StartsWith("Interest", main.Text)
         main.Close()
+    End Sub
+
+    ''' <summary>Answers the save dialog with a file name.</summary>
+    Private Shared Sub SaveAs(ByVal f As Form, ByVal path As String)
+        Dim all = AllControls(f).ToList()
+        all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
+        all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+    End Sub
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    <Fact>
+    Public Sub ReportOfTheCalculationIsExportedWithItsItemsAndTotals()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        EnterCalculation(main, AddRateTable())
+        Dim csv = IO.Path.Combine(DataFolder, "obracun.csv")
+        Dim html = IO.Path.Combine(DataFolder, "obracun.htm")
+        WithDialogs(Sub(f) SaveAs(f, csv), Sub() main.pb_export_excel.PerformClick())
+        WithDialogs(Sub(f) SaveAs(f, html), Sub() main.pb_export_html.PerformClick())
+
+        Dim lines = IO.File.ReadAllLines(csv)
+        Assert.Contains("Dužnik d.o.o.", lines(0))
+        Assert.Contains(lines, Function(l) l.Contains("Račun 1") AndAlso l.Contains("1.000,00"))
+        ' The interest rows of Račun 1: 1.1.-30.6. at 10% and 1.7.-30.9. at 12%.
+        Assert.Contains(lines, Function(l) l.Contains("181") AndAlso l.Contains("49,59"))
+        Assert.Contains(lines, Function(l) l.Contains("92") AndAlso l.Contains("30,25"))
+        ' Totals still owed: principal 1500 - 192.57, interest 146.97 - 107.43, debt 1346.97.
+        Assert.Equal("""Ukupno"";""1.307,43"";""39,54"";""1.346,97""", lines.Last())
+        Dim text = IO.File.ReadAllText(html)
+        Assert.Contains("<td>Mjesto</td>", text)
+        Assert.Contains("<td>39,54</td>", text)
     End Sub
 
 End Class

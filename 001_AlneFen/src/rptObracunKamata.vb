@@ -8,8 +8,8 @@ Public Class rptObracunKamata
     Inherits XtraReport
 
     Friend RptDataSet As New ReportDataSet
-    Friend lblMjesto As New XRLabel With {.Text = "#40#"}
-    Friend lblOIB As New XRLabel With {.Text = "#41#"}
+    Friend lblMjesto As New XRLabel With {.Text = "#5#"}
+    Friend lblOIB As New XRLabel With {.Text = "#4#"}
 
     Public Sub New()
         DataSource = RptDataSet
