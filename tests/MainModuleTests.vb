@@ -163,7 +163,22 @@ Public Class MainModuleTests
         Assert.DoesNotContain("frmErrorMessage", seen)
         Assert.True(main.PanelLista.Visible)
         Assert.StartsWith("Interest", main.Text)
+        ' Every #n# caption is translated when the form is initialized.
+        Dim captions = AllControls(main).Select(Function(c) c.Text).Concat(main.BM.Items.Select(Function(i) i.Caption))
+        Assert.DoesNotContain(captions, Function(t) Text.RegularExpressions.Regex.IsMatch(If(t, ""), "#\d+#"))
+        Assert.Contains("Mjesto", captions)
         main.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TextsAreTranslatedForEachCultureWithEnglishAsFallback()
+        AlneFen.Functions.LoadLanguageStringTable()
+        Assert.Equal("Mjesto", AlneFen.Functions.Translate(5, "hr-HR"))
+        Assert.Equal("Mesto", AlneFen.Functions.Translate(5, "sr-Latn-CS"))
+        Assert.Equal("Place", AlneFen.Functions.Translate(5, "en-US"))
+        Assert.Equal("Place", AlneFen.Functions.Translate(5, "de-DE"))
+        Assert.Equal("", AlneFen.Functions.Translate(999, "hr-HR"))
+        Assert.Equal("Izmjeni glavnicu", AlneFen.Functions.TranslateString("#7#Izmjeni glavnicu"))
     End Sub
 
     ''' <summary>Answers the save dialog with a file name.</summary>

@@ -23,9 +23,11 @@ Public Module TestHelpers
     ''' <summary>Answers every dialog that opens while the action runs with the given handler.</summary>
     Public Sub WithDialogs(ByVal handler As Action(Of Form), ByVal action As Action)
         Dim t As New Windows.Forms.Timer With {.Interval = 100}
+        Dim handled As New HashSet(Of Form)
+        ' Each dialog is answered once, outside the timer's tick, so an answer may open another dialog.
         AddHandler t.Tick, Sub()
                                For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.Modal Then handler(f)
+                                   If f.Modal AndAlso handled.Add(f) Then f.BeginInvoke(Sub() handler(f))
                                Next
                            End Sub
         t.Start()

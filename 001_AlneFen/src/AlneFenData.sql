@@ -79,3 +79,9 @@ CREATE TABLE interest_obracun_uplata (
   datum datetime,
   opis nvarchar(500),
   iznos numeric(18,2));
+
+CREATE TABLE interest_greska (
+  id INTEGER PRIMARY KEY AUTOINCREMENT NOT NULL,
+  datum datetime,
+  tekst ntext,
+  izvor ntext);

@@ -26,7 +26,7 @@ Friend Module Variables
     Friend SubscriptionDays As Integer = -1
 
     ' The error dialog: the support address it mails to (none: mailing is off) and whether it may save the error.
-    Friend ErrorSupportEmail As String = ""
+    Friend ErrorSupportEmail As String = "podrska@vendor.example"
     Friend ErrorSave As Boolean = True
 
 End Module
