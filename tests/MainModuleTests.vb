@@ -171,6 +171,33 @@ Public Class MainModuleTests
     End Sub
 
     <Fact>
+    Public Sub InstalmentScheduleSumsToTheDebtBothWays()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        EnterCalculation(main, AddRateTable())
+        Dim schedule = Function() CType(main.CalcGrid.DataSource, DataTable).Rows.Cast(Of DataRow).
+                                      Select(Function(r) Tuple.Create(CDate(r("datum")), CDec(r("iznos")))).ToList()
+
+        main.CalcEdit.ShowPopup()
+        ' By number of instalments: 1346.97 in three, the last one ending on the calculation date.
+        main.chk_calc_iznos.Checked = True
+        main.CalcBrojRata.Value = 3
+        main.pb_calc_kalkuliraj.PerformClick()
+        Assert.Equal({448.99D, 448.99D, 448.99D}, schedule().Select(Function(r) r.Item2))
+        Assert.Equal(#10/31/2021#, schedule()(0).Item1)
+
+        ' By instalment amount: 500 a month from the calculation date, the rest in the last one.
+        main.chk_calc_broj.Checked = True
+        Assert.False(main.chk_calc_iznos.Checked)
+        main.CalcIznosRate.Value = 500
+        main.pb_calc_kalkuliraj.PerformClick()
+        Assert.Equal({500D, 500D, 346.97D}, schedule().Select(Function(r) r.Item2))
+        Assert.Equal({#12/31/2021#, #1/31/2022#, #2/28/2022#}, schedule().Select(Function(r) r.Item1))
+        Assert.Equal("1.346,97", main.CalcLblUkupno.Text)
+        Assert.DoesNotContain("frmErrorMessage", seen)
+    End Sub
+
+    <Fact>
     Public Sub TextsAreTranslatedForEachCultureWithEnglishAsFallback()
         AlneFen.Functions.LoadLanguageStringTable()
         Assert.Equal("Mjesto", AlneFen.Functions.Translate(5, "hr-HR"))

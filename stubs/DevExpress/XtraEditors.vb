@@ -379,6 +379,16 @@ Namespace DevExpress.XtraEditors
             MyBase.Appearance = Windows.Forms.Appearance.Button
             TextImageRelation = TextImageRelation.ImageBeforeText
         End Sub
+
+        ''' <summary>Buttons of one GroupIndex in a container act as radio buttons.</summary>
+        Protected Overrides Sub OnCheckedChanged(ByVal e As EventArgs)
+            If Checked AndAlso GroupIndex <> 0 AndAlso Parent IsNot Nothing Then
+                For Each other In Parent.Controls.OfType(Of CheckButton)()
+                    If other IsNot Me AndAlso other.GroupIndex = GroupIndex Then other.Checked = False
+                Next
+            End If
+            MyBase.OnCheckedChanged(e)
+        End Sub
     End Class
 
     Public Class LabelControl
