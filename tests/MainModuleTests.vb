@@ -197,11 +197,113 @@ Public Class MainModuleTests
         Assert.DoesNotContain("frmErrorMessage", seen)
     End Sub
 
+    ''' <summary>The settings window as the main form's settings button opens it.</summary>
+    Private Shared Function OpenSettings() As AlneFen.frmSetup
+        Dim setup As New AlneFen.frmSetup
+        setup.Show()
+        setup.FormActivated()
+        Application.DoEvents()
+        Return setup
+    End Function
+
+    <Fact>
+    Public Sub ChosenServiceRateTableIsImportedAndNotOfferedAgain()
+        FirstStart()
+        Dim db = AlneFen.Variables.Common
+        Dim setup = OpenSettings()
+        Assert.Equal(3, setup.KamL1.Items.Count)
+        setup.KamL1.SetItemChecked(0, True)
+        Application.DoEvents()
+        Assert.True(setup.Spremi())
+        setup.Close()
+
+        Dim imported = db.GetDataRow("SELECT * FROM interest_kamata_glava WHERE imported=1")
+        Assert.Equal("Zakonska zatezna kamata (uzorak)", imported("naziv"))
+        Assert.Equal(3, db.GetRowCount("interest_kamata_stavka", "kamata_glava_id=" & imported("id")))
+        Assert.Equal(11.5D, db.GetSingleValue("interest_kamata_stavka", "stopa", "", "kamata_glava_id=" & imported("id") & " AND oznaka='G' ORDER BY datum DESC"))
+
+        ' The stored guid is compared without case: a table already imported is not offered again.
+        db.ExecuteSQL("UPDATE interest_kamata_glava SET [guid]=UPPER([guid])")
+        setup = OpenSettings()
+        Assert.Equal(2, setup.KamL1.Items.Count)
+        Assert.False(setup.pb_delete_vrsta.Enabled)
+        setup.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MarginsClosingOrderAndCountryAreSaved()
+        FirstStart()
+        Dim db = AlneFen.Variables.Common
+        Dim seen As New List(Of String)
+        Dim setup = OpenSettings()
+        setup.MarginTop.Value = 15
+        ' Glavnica (closing position 2) moves down past Slobodno.
+        setup.ZatvaranjeView.ClearSelection()
+        setup.ZatvaranjeView.SelectRow(1)
+        setup.pb_zatvaranje_down.PerformClick()
+        ' The unchanged country asks nothing.
+        WithDialogs(Sub(f)
+                        seen.Add(f.GetType().Name)
+                        f.Close()
+                    End Sub, Sub() Assert.True(setup.Spremi()))
+        Assert.Empty(seen)
+        Assert.Equal(15D, CDec(db.GetSingleValue("interest_config", "ispis_margin_top")))
+        Assert.Equal(3, CInt(db.GetSingleValue("interest_zatvaranje", "poz", "", "naziv='Glavnica'")))
+        setup.Close()
+
+        ' Another country is applied as the culture, and the restart is offered.
+        setup = OpenSettings()
+        Assert.Equal(15D, setup.MarginTop.Value)
+        setup.Country.EditValue = "sr"
+        WithDialogs(Sub(f)
+                        seen.Add(f.GetType().Name)
+                        f.Close()
+                    End Sub, Sub() Assert.True(setup.Spremi()))
+        Assert.Single(seen)
+        Assert.Equal("sr", db.GetSingleValue("interest_config", "country"))
+        Assert.Equal("sr-Latn-RS", Threading.Thread.CurrentThread.CurrentCulture.Name)
+        setup.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RateTableUsedByACalculationIsNotDeleted()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        Dim rates = AddRateTable()
+        EnterCalculation(main, rates)
+        main.pb_obracun_spremi.PerformClick()
+        Dim setup = OpenSettings()
+        setup.VrstaView.ClearSelection()
+        setup.VrstaView.SelectRow(0)
+        setup.VrstaView.FocusedRowHandle = 0
+        Assert.True(setup.pb_delete_vrsta.Enabled)
+        Dim answers As New List(Of String)
+        ' The question is answered Yes; the refusal is closed.
+        WithDialogs(Sub(f)
+                        answers.Add(f.GetType().Name)
+                        Dim yes = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                        If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
+                    End Sub, Sub() setup.DeleteItem())
+        Assert.Equal(2, answers.Count)
+        Assert.Equal(2, AlneFen.Variables.Common.GetRowCount("interest_kamata_stavka", "kamata_glava_id=" & rates.ToString))
+        setup.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UnreachableDataServiceShowsTheErrorPanel()
+        FirstStart()
+        Server.Stop()
+        Dim setup = OpenSettings()
+        Assert.True(setup.PanelKamataError.Visible)
+        Assert.False(setup.PanelKamata.Visible)
+        setup.Close()
+    End Sub
+
     <Fact>
     Public Sub TextsAreTranslatedForEachCultureWithEnglishAsFallback()
         AlneFen.Functions.LoadLanguageStringTable()
         Assert.Equal("Mjesto", AlneFen.Functions.Translate(5, "hr-HR"))
-        Assert.Equal("Mesto", AlneFen.Functions.Translate(5, "sr-Latn-CS"))
+        Assert.Equal("Mesto", AlneFen.Functions.Translate(5, "sr-Latn-RS"))
         Assert.Equal("Place", AlneFen.Functions.Translate(5, "en-US"))
         Assert.Equal("Place", AlneFen.Functions.Translate(5, "de-DE"))
         Assert.Equal("", AlneFen.Functions.Translate(999, "hr-HR"))

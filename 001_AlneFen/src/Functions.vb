@@ -496,7 +496,7 @@ Module Functions
                 Case "hr"
                     CultureName = "hr-HR"
                 Case "sr", "cg"
-                    CultureName = "sr-Latn-CS"
+                    CultureName = "sr-Latn-RS"
             End Select
 
             Variables.AppUICulture = CultureName
