@@ -231,6 +231,40 @@ Public Class MainModuleTests
     End Sub
 
     <Fact>
+    Public Sub RateTableIsAddedWithItsRatesAndRenamed()
+        FirstStart()
+        Dim db = AlneFen.Variables.Common
+        Dim setup = OpenSettings()
+        Dim answer = Sub(f As Form, name As String)
+                         If TypeOf f Is AlneFen.frmVrstaObracuna Then
+                             Dim table = CType(f, AlneFen.frmVrstaObracuna)
+                             table.Naziv.Text = name
+                             If table.StavkaView.RowCount = 0 Then table.pb_dodaj.PerformClick()
+                             table.pb_save.PerformClick()
+                         ElseIf TypeOf f Is AlneFen.frmVrstaObracunaStopa Then
+                             Dim stopa = CType(f, AlneFen.frmVrstaObracunaStopa)
+                             stopa.Datum.DateTime = #1/1/2021# : stopa.Stopa.Value = 1 : stopa.Oznaka.EditValue = "M" : stopa.Tip.EditValue = "K"
+                             stopa.pb_spremi.PerformClick()
+                         Else
+                             f.Close()
+                         End If
+                     End Sub
+        WithDialogs(Sub(f) answer(f, "Ugovorna 1% mjesečno"), Sub() setup.pb_nova_vrsta.PerformClick())
+        Dim id = db.GetSingleValue("interest_kamata_glava", "id", "", "naziv='Ugovorna 1% mjesečno'")
+        Dim rate = db.GetDataRow("SELECT * FROM interest_kamata_stavka WHERE kamata_glava_id=" & id.ToString)
+        Assert.Equal({1D, "M", "K"}, New Object() {rate("stopa"), rate("oznaka"), rate("tip")})
+        Assert.Contains(Enumerable.Range(0, setup.VrstaView.RowCount), Function(h) setup.VrstaView.GetDataRow(h)("naziv").Equals("Ugovorna 1% mjesečno"))
+
+        ' Opened again, renamed; its rate stays.
+        setup.VrstaView.ClearSelection()
+        setup.VrstaView.SelectRow(Enumerable.Range(0, setup.VrstaView.RowCount).First(Function(h) setup.VrstaView.GetDataRow(h)("id").Equals(id)))
+        WithDialogs(Sub(f) answer(f, "Ugovorna kamata"), Sub() setup.pb_edit_vrsta.PerformClick())
+        Assert.Equal("Ugovorna kamata", db.GetSingleValue("interest_kamata_glava", "naziv", id.ToString))
+        Assert.Equal(1, db.GetRowCount("interest_kamata_stavka", "kamata_glava_id=" & id.ToString))
+        setup.Close()
+    End Sub
+
+    <Fact>
     Public Sub MarginsClosingOrderAndCountryAreSaved()
         FirstStart()
         Dim db = AlneFen.Variables.Common
@@ -287,6 +321,40 @@ Public Class MainModuleTests
         Assert.Equal(2, answers.Count)
         Assert.Equal(2, AlneFen.Variables.Common.GetRowCount("interest_kamata_stavka", "kamata_glava_id=" & rates.ToString))
         setup.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LicencePanelShowsTheEvaluationAndOpensTheRegistration()
+        FirstStart()
+        Dim setup = OpenSettings()
+        Assert.Equal("-", setup.LicCtrl.Controls.Find("BrojLicence", True)(0).Text)
+        Dim seen As New List(Of String)
+        WithDialogs(Sub(f)
+                        seen.Add(f.GetType().Name)
+                        f.Close()
+                    End Sub, Sub() CType(setup.LicCtrl.Controls.Find("LicenseButton", True)(0), Button).PerformClick())
+        Assert.Equal({"frmRegister"}, seen)
+        setup.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AboutAndWebLinksNeverEndTheProgram()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        seen.Clear()
+        WithDialogs(Sub(f)
+                        seen.Add(f.GetType().Name)
+                        f.Close()
+                    End Sub, Sub()
+                                 main.pb_about.PerformClick()
+                                 main.pb_www.PerformClick()
+                                 main.pb_pomoc.PerformClick()
+                             End Sub)
+        ' The about box; a link opens its page or reports why it could not, through the error dialog.
+        Assert.Equal("frmAbout", seen(0))
+        Assert.All(seen.Skip(1), Sub(n) Assert.Equal("frmErrorMessage", n))
+        Assert.False(main.IsDisposed)
+        main.Close()
     End Sub
 
     <Fact>
