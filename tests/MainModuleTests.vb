@@ -338,6 +338,42 @@ Public Class MainModuleTests
     End Sub
 
     <Fact>
+    Public Sub UpdateAndSubscriptionReachTheMainFormAndTheUpdateStarts()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        Dim moduleEntry As New AlneFen.IInterest
+        main.IInterest = moduleEntry
+        Dim started = False
+        AddHandler moduleEntry.StartUpdate, Sub() started = True
+
+        ' What the launcher hands on after its update and subscription check.
+        moduleEntry.UpdateAvailable("1.1.0.0", "2026-12-01", "Nove kamatne stope.")
+        Assert.True(main.PanelInfo.Visible)
+        Assert.Equal("1.1.0.0", main.InfoVersion.Text)
+        Dim whatsNew As String = ""
+        WithDialogs(Sub(f)
+                        whatsNew = CType(f, AlneFen.frmUpdateDescription).Description.Text
+                        f.Close()
+                    End Sub, Sub() main.pb_update_whatsnew.PerformClick())
+        Assert.Equal("Nove kamatne stope.", whatsNew)
+
+        moduleEntry.SetSubscriptionInfo(True, Today.AddDays(400), 400)
+        Assert.Equal("Pretplata je aktivna.", main.pb_subscription.Caption)
+        moduleEntry.SetSubscriptionInfo(True, Today.AddDays(10), 10)
+        Assert.Equal("Pretplata završava za 10 dana.", main.pb_subscription.Caption)
+        moduleEntry.SetSubscriptionInfo(False, Nothing, -1)
+        Assert.Equal("Nema aktivne pretplate.", main.pb_subscription.Caption)
+        moduleEntry.SetNotification("Kamatna lista je ažurirana.")
+        Assert.Equal("Kamatna lista je ažurirana.", main.lblNotification.Caption)
+
+        ' The update button asks, then tells the launcher to update and closes the main form.
+        WithDialogs(Sub(f) AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick(),
+                    Sub() main.pb_update.PerformClick())
+        Assert.True(started)
+        Assert.False(main.Visible)
+    End Sub
+
+    <Fact>
     Public Sub AboutAndWebLinksNeverEndTheProgram()
         Dim seen As New List(Of String)
         Dim main = OpenMainForm(seen)
