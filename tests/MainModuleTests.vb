@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports JalnoRo.Database
 
 Public Class MainModuleTests
@@ -85,10 +86,10 @@ Public Class MainModuleTests
     End Function
 
     ''' <summary>A new calculation as a user enters it: header, two principals and a payment through their dialogs.</summary>
-    Private Shared Sub EnterCalculation(ByVal main As AlneFen.frmMainForm, ByVal rates As Object)
+    Private Shared Sub EnterCalculation(ByVal main As AlneFen.frmMainForm, ByVal rates As Object, Optional ByVal name As String = "Dužnik d.o.o.")
         main.NewItem()
         main.KamataGlava.EditValue = CLng(rates)
-        main.Naziv.EditValue = "Dužnik d.o.o."
+        main.Naziv.EditValue = name
         main.Datum.DateTime = #12/31/2021#
         main.simulacija_datum.DateTime = #12/31/2021#
         For Each p In {New With {.Opis = "Račun 1", .Datum = #1/1/2021#, .Iznos = 1000D}, New With {.Opis = "Račun 2", .Datum = #4/1/2021#, .Iznos = 500D}}
@@ -126,11 +127,7 @@ Public Class MainModuleTests
         Assert.Equal(1, AlneFen.Variables.Common.GetRowCount("interest_obracun_glava"))
         Assert.Equal(1346.97D, CDec(AlneFen.Variables.Common.GetSingleValue("interest_obracun_glava", "dug")))
 
-        ' Closed, listed, reopened and recalculated: the same figures.
-        WithDialogs(Sub(f)
-                        seen.Add(f.GetType().Name)
-                        f.Close()
-                    End Sub, Sub() main.pb_obracun_zatvori.PerformClick())
+        ' Saving returns to the list; reopened and recalculated, the calculation gives the same figures.
         Assert.True(main.PanelLista.Visible)
         Assert.Equal(1, main.KamataView.RowCount)
         Assert.Equal("Dužnik d.o.o.", main.KamataView.GetDataRow(0)("naziv"))
@@ -168,6 +165,96 @@ Public Class MainModuleTests
         Assert.DoesNotContain(captions, Function(t) Text.RegularExpressions.Regex.IsMatch(If(t, ""), "#\d+#"))
         Assert.Contains("Mjesto", captions)
         main.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CalculationsAreListedSearchedAndDeleted()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        Dim rates = AddRateTable()
+        For Each name In {"Prvi dužnik", "Drugi dužnik"}
+            EnterCalculation(main, rates, name)
+            ' Saving returns to the list.
+            main.pb_obracun_spremi.PerformClick()
+        Next
+        Assert.Equal(2, main.KamataView.RowCount)
+
+        main.text_search.EditValue = "Drugi"
+        main.pb_search.PerformClick()
+        Assert.Equal(1, main.KamataView.RowCount)
+        Assert.Equal("Drugi dužnik", main.KamataView.GetDataRow(0)("naziv"))
+
+        main.text_search.EditValue = ""
+        main.pb_search.PerformClick()
+        main.KamataView.SelectRow(0)
+        main.KamataView.SelectRow(1)
+        WithDialogs(Sub(f) AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick(),
+                    Sub() main.DeleteItem())
+        Assert.Equal(0, main.KamataView.RowCount)
+        Assert.Equal(0, AlneFen.Variables.Common.GetRowCount("interest_obracun_glava"))
+        Assert.Equal(0, AlneFen.Variables.Common.GetRowCount("interest_obracun_stavka"))
+        Assert.DoesNotContain("frmErrorMessage", seen)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAnUnsavedCalculationAsks()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        EnterCalculation(main, AddRateTable())
+        Dim asked = 0
+        WithDialogs(Sub(f)
+                        asked += 1
+                        AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "No").PerformClick()
+                    End Sub, Sub() main.pb_obracun_zatvori.PerformClick())
+        Assert.Equal(1, asked)
+        Assert.True(main.PanelLista.Visible)
+        Assert.Equal(0, AlneFen.Variables.Common.GetRowCount("interest_obracun_glava"))
+    End Sub
+
+    <Fact>
+    Public Sub PaymentClosesInTheSetOrder()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        Dim rates = AddRateTable()
+        Dim db = AlneFen.Variables.Common
+        Dim costId = CInt(db.GetSingleValue("interest_zatvaranje", "id", "", "naziv='Trošak'"))
+        Dim principalId = CInt(db.GetSingleValue("interest_zatvaranje", "id", "", "naziv='Glavnica'"))
+        main.NewItem()
+        main.KamataGlava.EditValue = CLng(rates)
+        main.Naziv.EditValue = "Redoslijed"
+        main.Datum.DateTime = #1/1/2021#
+        main.simulacija_datum.DateTime = #1/1/2021#
+        main.datum_obracuna_zakljucan.Checked = True
+        For Each p In {New With {.Opis = "Trošak", .Iznos = 50D, .Zatvaranje = costId}, New With {.Opis = "Račun", .Iznos = 1000D, .Zatvaranje = principalId}}
+            WithDialogs(Sub(f)
+                            Dim g = CType(f, AlneFen.frmGlavnica)
+                            g.Opis.EditValue = p.Opis : g.Datum.DateTime = #1/1/2021# : g.Datum_kamate.DateTime = #1/1/2021# : g.Iznos.Value = p.Iznos
+                            g.ZatvaranjeID.ID = p.Zatvaranje
+                            g.pb_spremi.PerformClick()
+                        End Sub, Sub() main.pb_glavnica_nova.PerformClick())
+        Next
+        WithDialogs(Sub(f)
+                        Dim u = CType(f, AlneFen.frmUplata)
+                        u.Opis.EditValue = "Uplata" : u.Datum.DateTime = #1/1/2021# : u.Iznos.Value = 60D
+                        u.pb_spremi.PerformClick()
+                    End Sub, Sub() main.pb_uplata_nova.PerformClick())
+        Dim closed = Function() CType(main.StavkaGrid.DataSource, DataTable).Rows.Cast(Of DataRow).
+                         Where(Function(r) r.RowState <> DataRowState.Deleted AndAlso CStr(r("vrsta")) = "G" AndAlso CInt(r("dug_pot")) = 1).
+                         Select(Function(r) CStr(r("opis")) & " " & CDec(r("iznos")).ToString("0.00", CultureInfo.InvariantCulture)).ToList()
+
+        ' Costs first: one day's interest on each (0.01, 0.27) is paid before its principal.
+        Assert.Equal({"Trošak 50.00", "Račun 9.72"}, closed())
+
+        main.pb_obracun_spremi.PerformClick()
+        main.KamataView.SelectRow(0)
+        main.OpenItem()
+        ' Principal moved before costs in the closing-order popup: the payment goes to Račun alone.
+        main.pb_zatvaranje.ShowPopup()
+        main.ZatvaranjeView.ClearSelection()
+        main.ZatvaranjeView.SelectRow(Enumerable.Range(0, main.ZatvaranjeView.RowCount).First(Function(h) main.ZatvaranjeView.GetDataRow(h)("naziv").Equals("Glavnica")))
+        main.pb_zatvaranje_up.PerformClick()
+        Assert.Equal({"Račun 59.73"}, closed())
+        Assert.DoesNotContain("frmErrorMessage", seen)
     End Sub
 
     <Fact>

@@ -96,7 +96,7 @@ Public Class xDataChooser
 
         Dim vrati As String = "", c_id, c_naziv, sifra_tabela As String
         c_naziv = "naziv"
-        c_id = ""
+        c_id = "id"
         sifra_tabela = ""
 
         Select Case _DataType
