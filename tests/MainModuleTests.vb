@@ -533,6 +533,34 @@ Public Class MainModuleTests
         Dim text = IO.File.ReadAllText(html)
         Assert.Contains("<td>Mjesto</td>", text)
         Assert.Contains("<td>39,54</td>", text)
+
+        Dim pdf = IO.Path.Combine(DataFolder, "obracun.pdf")
+        Dim rtf = IO.Path.Combine(DataFolder, "obracun.rtf")
+        WithDialogs(Sub(f) SaveAs(f, pdf), Sub() main.pb_export_pdf.PerformClick())
+        WithDialogs(Sub(f) SaveAs(f, rtf), Sub() main.pb_export_rtf.PerformClick())
+        Dim pdfText = Global.System.Text.Encoding.GetEncoding(1252).GetString(IO.File.ReadAllBytes(pdf))
+        Assert.StartsWith("%PDF-1.4", pdfText)
+        Assert.Contains("(Ukupno   1.307,43   39,54   1.346,97) '", pdfText)
+        Assert.StartsWith("{\rtf1", IO.File.ReadAllText(rtf))
+        Assert.Contains("Ukupno\tab 1.307,43", IO.File.ReadAllText(rtf))
+
+        ' The preview window and the print dialog open; an evaluation licence puts the watermark on the report.
+        Dim windows As New List(Of String)
+        WithDialogs(Sub(f)
+                        windows.Add(f.Text)
+                        f.Close()
+                    End Sub, Sub()
+                                 main.pb_obracun_preview.PerformClick()
+                                 main.pb_obracun_ispis.PerformClick()
+                             End Sub)
+        Assert.Equal(2, windows.Count)
+        Assert.Equal("Pregled ispisa", windows(0))
+        AlneFen.Functions.EvaluationLicense = True
+        Dim marked = IO.Path.Combine(DataFolder, "obracun-probna.htm")
+        WithDialogs(Sub(f) SaveAs(f, marked), Sub() main.pb_export_html.PerformClick())
+        Assert.Contains("NEREGISTRIRANA VERZIJA PROGRAMA", IO.File.ReadAllText(marked))
+        AlneFen.Functions.EvaluationLicense = False
+        Assert.DoesNotContain("frmErrorMessage", seen)
     End Sub
 
 End Class
