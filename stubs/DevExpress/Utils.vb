@@ -74,19 +74,15 @@ Namespace DevExpress.Utils
         Public Property UseForeColor As Boolean
         Public Property UseFont As Boolean
         Public Property UseTextOptions As Boolean
-        Public Property UseBorderColor As Boolean
         Public Property UseImage As Boolean
     End Class
 
     ''' <summary>Colours and font of an element; the owner applies them where a plain control can.</summary>
     Public Class AppearanceObject
         Public Property BackColor As Color = Color.Empty
-        Public Property BackColor2 As Color = Color.Empty
         Public Property ForeColor As Color = Color.Empty
-        Public Property BorderColor As Color = Color.Empty
         Public Property Font As Font
         Public Property Image As Image
-        Public Property GradientMode As Drawing2D.LinearGradientMode
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
 
@@ -119,7 +115,6 @@ Namespace DevExpress.Utils
 
     Public Class SuperToolTip
         Public ReadOnly Property Items As New List(Of ToolTipItem)
-        Public Property AllowHtmlText As DefaultBoolean = DefaultBoolean.Default
 
         ''' <summary>The tool tip of a title and its contents.</summary>
         Public Sub Setup(ByVal args As SuperToolTipSetupArgs)
@@ -183,8 +178,6 @@ Namespace DevExpress.LookAndFeel
         Public Shared ReadOnly Property [Default] As New UserLookAndFeel
         Public Property SkinName As String = ""
         Public Property Style As LookAndFeelStyle = LookAndFeelStyle.Skin
-        Public Property UseDefaultLookAndFeel As Boolean = True
-        Public Property UseWindowsXPTheme As Boolean
     End Class
 
     Public Class DefaultLookAndFeel

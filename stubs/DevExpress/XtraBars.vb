@@ -155,7 +155,6 @@ Namespace DevExpress.XtraBars
         Public Property GroupIndex As Integer
         Public Property ImageIndex As Integer = -1
         Public Property LargeImageIndex As Integer = -1
-        Public Property LargeGlyph As Image
         Public Property PaintStyle As BarItemPaintStyle
         Public Property Alignment As BarItemLinkAlignment
         Public Property RibbonStyle As RibbonItemStyles
@@ -254,7 +253,6 @@ Namespace DevExpress.XtraBars
 
         Public Property ButtonStyle As BarButtonStyle
         Public Property DropDownControl As PopupMenu
-        Public Property ActAsDropDown As Boolean
 
         Public Sub New()
         End Sub
@@ -558,8 +556,6 @@ Namespace DevExpress.XtraBars.Ribbon
     Public Class RibbonGallery
         Public Property AllowHoverImages As Boolean
         Public Property ImageSize As Size
-        Public Property HoverImageSize As Size
-        Public Property ColumnCount As Integer
         Public ReadOnly Property Groups As New GalleryItemGroupCollection
     End Class
 

@@ -161,8 +161,6 @@ Namespace DevExpress.XtraEditors.Mask
     Public Class MaskProperties
         Public Property EditMask As String = ""
         Public Property MaskType As MaskType
-        Public Property UseMaskAsDisplayFormat As Boolean
-        Public Property IgnoreMaskBlank As Boolean = True
         Public Property PlaceHolder As Char = "_"c
         Public Property ShowPlaceHolders As Boolean = True
     End Class
@@ -184,7 +182,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property AllowFocused As Boolean = True
         Public Property AutoHeight As Boolean = True
         Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property AppearanceDisabled As New AppearanceObject
         Public ReadOnly Property DisplayFormat As New FormatInfo
         Public ReadOnly Property EditFormat As New FormatInfo
         Public ReadOnly Property Mask As New Mask.MaskProperties
@@ -395,8 +392,6 @@ Namespace DevExpress.XtraEditors
         Inherits Label
         Public ReadOnly Property Appearance As New AppearanceObject
         Public Property AutoSizeMode As LabelAutoSizeMode
-        Public Property AllowHtmlString As Boolean
-        Public Property LineVisible As Boolean
     End Class
 
     Public Class GroupControl
@@ -408,7 +403,6 @@ Namespace DevExpress.XtraEditors
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
         Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property AppearanceCaption As New AppearanceObject
         Public Property ShowCaption As Boolean = True
         Public Property BorderStyle As BorderStyles
         Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel
@@ -425,7 +419,6 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property Appearance As New AppearanceObject
         Public Shadows Property BorderStyle As BorderStyles
         Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel
-        Public Property ContentImage As Image
     End Class
 
     Public Class SplitContainerControl
@@ -780,12 +773,6 @@ Namespace DevExpress.XtraEditors
             Set(ByVal value As String)
             End Set
         End Property
-
-        Public Function GetColumnValue(ByVal fieldName As String) As Object
-            Dim row = TryCast(Combo.SelectedItem, DataRowView)
-            If row Is Nothing Then Return Nothing
-            Return row(fieldName)
-        End Function
     End Class
 
     Public Class CheckEdit
@@ -954,7 +941,6 @@ Namespace DevExpress.XtraEditors
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
-        Public Property PopupContainerProperties As RepositoryItemPopupContainerEdit
         Public Property OwnerEdit As PopupContainerEdit
     End Class
 
@@ -999,7 +985,6 @@ Namespace DevExpress.XtraEditors
         End Sub
         Public ReadOnly Property Appearance As New AppearanceObject
         Public Shadows Property BorderStyle As BorderStyles
-        Public Property ImageList As Object
 
         Public ReadOnly Property ItemCount As Integer
             Get

@@ -104,10 +104,6 @@ Namespace DevExpress.XtraGrid.Columns
                 Return Me.FirstOrDefault(Function(c) String.Equals(c.FieldName, fieldName, StringComparison.OrdinalIgnoreCase))
             End Get
         End Property
-
-        Public Function ColumnByFieldName(ByVal fieldName As String) As GridColumn
-            Return Item(fieldName)
-        End Function
     End Class
 
     Public Class GridColumnSortInfo
@@ -133,12 +129,6 @@ Namespace DevExpress.XtraGrid.Columns
                 Add(i)
             Next
         End Sub
-
-        Public Sub ClearAndAddRange(ByVal infos As GridColumnSortInfo())
-            Clear()
-            AddRange(infos)
-        End Sub
-
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As GridColumnSortInfo)
             MyBase.InsertItem(index, item)
             View.LayoutChanged()
@@ -289,21 +279,10 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Function IsDataRow(ByVal rowHandle As Integer) As Boolean
             Return rowHandle >= 0 AndAlso rowHandle < RowCount
         End Function
-
-        Public Function IsValidRowHandle(ByVal rowHandle As Integer) As Boolean
-            Return IsDataRow(rowHandle)
-        End Function
-
         Public Function GetDataRow(ByVal rowHandle As Integer) As DataRow
             If Not IsDataRow(rowHandle) Then Return Nothing
             Return TryCast(Rows(rowHandle), DataRowView)?.Row
         End Function
-
-        Public Function GetRow(ByVal rowHandle As Integer) As Object
-            If Not IsDataRow(rowHandle) Then Return Nothing
-            Return Rows(rowHandle)
-        End Function
-
         Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal fieldName As String) As Object
             Dim row = GetDataRow(rowHandle)
             If row Is Nothing OrElse Not row.Table.Columns.Contains(fieldName) Then Return Nothing
@@ -313,12 +292,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal column As GridColumn) As Object
             Return GetRowCellValue(rowHandle, column.FieldName)
         End Function
-
-        Public Sub SetRowCellValue(ByVal rowHandle As Integer, ByVal fieldName As String, ByVal value As Object)
-            Dim row = GetDataRow(rowHandle)
-            If row IsNot Nothing Then row(fieldName) = If(value, DBNull.Value)
-        End Sub
-
         Public Property FocusedRowHandle As Integer
             Get
                 If Table IsNot Nothing AndAlso Table.CurrentRow IsNot Nothing Then Return Table.CurrentRow.Index
@@ -467,25 +440,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 c.Visible = e.GetAttribute("visible") = "1"
             Next
         End Sub
-
-        Public Function CalcHitInfo(ByVal pt As Point) As ViewInfo.GridHitInfo
-            Dim h = Table?.HitTest(pt.X, pt.Y)
-            Return New ViewInfo.GridHitInfo(If(h Is Nothing, InvalidRowHandle, h.RowIndex))
-        End Function
-    End Class
-End Namespace
-
-Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
-    Public Class GridHitInfo
-        Public ReadOnly Property RowHandle As Integer
-        Public Sub New(ByVal rowHandle As Integer)
-            Me.RowHandle = rowHandle
-        End Sub
-        Public ReadOnly Property InRow As Boolean
-            Get
-                Return RowHandle >= 0
-            End Get
-        End Property
     End Class
 End Namespace
 
@@ -505,8 +459,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property EnableAppearanceEvenRow As Boolean
         Public Property EnableAppearanceOddRow As Boolean
         Public Property ShowFooter As Boolean
-        Public Property ShowBands As Boolean = True
-        Public Property ShowColumnHeaders As Boolean = True
     End Class
 
     Public Class GridOptionsBehavior
@@ -529,7 +481,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
     Public Class GridViewAppearances
         Public ReadOnly Property FooterPanel As New AppearanceObject
         Public ReadOnly Property Row As New AppearanceObject
-        Public ReadOnly Property HeaderPanel As New AppearanceObject
     End Class
 
     Public Class GridView
@@ -556,7 +507,6 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
     Public Class BandedGridColumn
         Inherits GridColumn
         Public Property OwnerBand As GridBand
-        Public Property ColVIndex As Integer
         Public Property RowIndex As Integer
     End Class
 
@@ -708,11 +658,6 @@ Namespace DevExpress.XtraGrid
                 ShowData()
             End Set
         End Property
-
-        Public Sub RefreshDataSource()
-            ShowData()
-        End Sub
-
         Public Sub ForceInitialize()
             ShowData()
         End Sub

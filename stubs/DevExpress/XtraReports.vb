@@ -37,7 +37,6 @@ Namespace DevExpress.XtraReports.UI
         Public Property Name As String = ""
         Public Property Text As String = ""
         Public Property Font As Font
-        Public Property LocationF As PointF
         Public Property SizeF As SizeF
         Public ReadOnly Property DataBindings As New XRBindingCollection
 
@@ -55,7 +54,6 @@ Namespace DevExpress.XtraReports.UI
     Public Class Band
         Inherits Component
         Public Property Name As String = ""
-        Public Property HeightF As Single
         Public ReadOnly Property Controls As New List(Of XRLabel)
     End Class
 

@@ -20,7 +20,6 @@ Namespace DevExpress.XtraTab
         Private _Index As Integer
 
         Public Property Image As Image
-        Public Property Tooltip As String = ""
 
         Public Property PageVisible As Boolean
             Get
