@@ -58,14 +58,19 @@ Public Class MainModuleTests
         Assert.DoesNotContain("frmStartInfoScreen", FirstStart())
     End Sub
 
+    ''' <summary>A dialog answer that notes the dialog and closes it.</summary>
+    Private Shared Function Closing(ByVal seen As List(Of String)) As Action(Of Form)
+        Return Sub(f)
+                   seen.Add(f.GetType().Name)
+                   f.Close()
+               End Sub
+    End Function
+
     ''' <summary>The main form on the prepared database, as Initialize opens it once the licence check has passed.</summary>
     Private Function OpenMainForm(ByVal seen As List(Of String)) As AlneFen.frmMainForm
         FirstStart()
         AlneFen.Functions.EvaluationLicense = False
-        WithDialogs(Sub(f)
-                        seen.Add(f.GetType().Name)
-                        f.Close()
-                    End Sub, Sub()
+        WithDialogs(Closing(seen), Sub()
                                  AlneFen.Functions.SetCulture()
                                  AlneFen.Functions.AppMainForm = New AlneFen.frmMainForm
                                  AlneFen.Functions.AppMainForm.Initialize()
@@ -143,20 +148,8 @@ Public Class MainModuleTests
 
     <Fact>
     Public Sub MainFormOpensOnThePreparedDatabaseBehindTheLicenceCheck()
-        FirstStart()
-        ' What Initialize does once the licence check has passed, which no key passes here.
         Dim seen As New List(Of String)
-        WithDialogs(Sub(f)
-                        seen.Add(f.GetType().Name)
-                        f.Close()
-                    End Sub, Sub()
-                                 AlneFen.Functions.SetCulture()
-                                 AlneFen.Functions.AppMainForm = New AlneFen.frmMainForm
-                                 AlneFen.Functions.AppMainForm.Initialize()
-                                 AlneFen.Functions.AppMainForm.Show()
-                                 Application.DoEvents()
-                             End Sub)
-        Dim main = AlneFen.Functions.AppMainForm
+        Dim main = OpenMainForm(seen)
         Assert.DoesNotContain("frmErrorMessage", seen)
         Assert.True(main.PanelLista.Visible)
         Assert.StartsWith("Interest", main.Text)
@@ -363,10 +356,7 @@ Public Class MainModuleTests
         setup.ZatvaranjeView.SelectRow(1)
         setup.pb_zatvaranje_down.PerformClick()
         ' The unchanged country asks nothing.
-        WithDialogs(Sub(f)
-                        seen.Add(f.GetType().Name)
-                        f.Close()
-                    End Sub, Sub() Assert.True(setup.Spremi()))
+        WithDialogs(Closing(seen), Sub() Assert.True(setup.Spremi()))
         Assert.Empty(seen)
         Assert.Equal(15D, CDec(db.GetSingleValue("interest_config", "ispis_margin_top")))
         Assert.Equal(3, CInt(db.GetSingleValue("interest_zatvaranje", "poz", "", "naziv='Glavnica'")))
@@ -376,10 +366,7 @@ Public Class MainModuleTests
         setup = OpenSettings()
         Assert.Equal(15D, setup.MarginTop.Value)
         setup.Country.EditValue = "sr"
-        WithDialogs(Sub(f)
-                        seen.Add(f.GetType().Name)
-                        f.Close()
-                    End Sub, Sub() Assert.True(setup.Spremi()))
+        WithDialogs(Closing(seen), Sub() Assert.True(setup.Spremi()))
         Assert.Single(seen)
         Assert.Equal("sr", db.GetSingleValue("interest_config", "country"))
         Assert.Equal("sr-Latn-RS", Threading.Thread.CurrentThread.CurrentCulture.Name)
@@ -416,10 +403,7 @@ Public Class MainModuleTests
         Dim setup = OpenSettings()
         Assert.Equal("-", setup.LicCtrl.Controls.Find("BrojLicence", True)(0).Text)
         Dim seen As New List(Of String)
-        WithDialogs(Sub(f)
-                        seen.Add(f.GetType().Name)
-                        f.Close()
-                    End Sub, Sub() CType(setup.LicCtrl.Controls.Find("LicenseButton", True)(0), Button).PerformClick())
+        WithDialogs(Closing(seen), Sub() CType(setup.LicCtrl.Controls.Find("LicenseButton", True)(0), Button).PerformClick())
         Assert.Equal({"frmRegister"}, seen)
         setup.Close()
     End Sub
@@ -465,10 +449,7 @@ Public Class MainModuleTests
         Dim seen As New List(Of String)
         Dim main = OpenMainForm(seen)
         seen.Clear()
-        WithDialogs(Sub(f)
-                        seen.Add(f.GetType().Name)
-                        f.Close()
-                    End Sub, Sub()
+        WithDialogs(Closing(seen), Sub()
                                  main.pb_about.PerformClick()
                                  main.pb_www.PerformClick()
                                  main.pb_pomoc.PerformClick()
