@@ -13,7 +13,7 @@ if [ "${1:-}" = "--stop" ]; then
 fi
 dotnet build Interest.sln -nologo -v q
 # CommonApplicationData under Mono is /usr/share.
-data="${INTEREST_DATA:-/usr/share/JalnoRo Software/ObdaBex/INT}"
+data="/usr/share/JalnoRo Software/ObdaBex/INT"
 mkdir -p "$data"
 cp 001_AlneFen/src/bin/Debug/net48/*.dll "$data/"
 if ! { [ -f "$pidfile" ] && kill -0 "$(cat "$pidfile")" 2>/dev/null; }; then
