@@ -445,6 +445,30 @@ Public Class MainModuleTests
     End Sub
 
     <Fact>
+    Public Sub ImportedRateTableIsRefreshedWhileSubscribed()
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        Dim db = AlneFen.Variables.Common
+        ' An imported table holding one old rate of the service's table (its guid in capitals).
+        db.ExecuteSQL("INSERT INTO interest_kamata_glava (naziv, [guid], imported) VALUES ('Zakonska', '7A1C2E3F-0B4D-4E5F-8A9B-0C1D2E3F4A01', 1)")
+        Dim id = db.GetSingleValue("interest_kamata_glava", "id", "", "naziv='Zakonska'")
+        db.ExecuteSQL("INSERT INTO interest_kamata_stavka (kamata_glava_id, datum, stopa, oznaka, tip, pripis, [guid]) VALUES (" & id.ToString & ", '2020-01-01 00:00:00', 5.5, 'G', 'P', 0, '5e0a7c11-1111-4a00-8000-000000000001')")
+
+        Dim moduleEntry As New AlneFen.IInterest
+        moduleEntry.SetSubscriptionInfo(True, Today.AddDays(400), 400)
+        Dim until = Now.AddSeconds(20)
+        Do While main.lblNotification.Caption = "" AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.Equal("Kamatna lista ""Zakonska"" je ažurirana.", main.lblNotification.Caption)
+        Assert.Equal(3, db.GetRowCount("interest_kamata_stavka", "kamata_glava_id=" & id.ToString))
+        Assert.Equal(11.5D, CDec(db.GetSingleValue("interest_kamata_stavka", "stopa", "", "kamata_glava_id=" & id.ToString & " AND datum >= '2024-07-01'")))
+        Assert.DoesNotContain("frmErrorMessage", seen)
+        main.Close()
+    End Sub
+
+    <Fact>
     Public Sub AboutAndWebLinksNeverEndTheProgram()
         Dim seen As New List(Of String)
         Dim main = OpenMainForm(seen)
