@@ -308,6 +308,23 @@ Public Class MainModuleTests
         Assert.Equal(2, setup.KamL1.Items.Count)
         Assert.False(setup.pb_delete_vrsta.Enabled)
         setup.Close()
+
+        ' A calculation on the imported table: 1000 from 1.1.2024, proportional yearly 7.75% to 30.6. (182 of 366
+        ' days) and 11.5% to 31.12. (184 days): 1000 * (1.0775^(182/366) - 1) + 1000 * (1.115^(184/366) - 1).
+        Dim seen As New List(Of String)
+        Dim main = OpenMainForm(seen)
+        main.NewItem()
+        main.KamataGlava.EditValue = CLng(imported("id"))
+        main.Naziv.EditValue = "Uvezena lista"
+        main.Datum.DateTime = #12/31/2024#
+        main.simulacija_datum.DateTime = #12/31/2024#
+        WithDialogs(Sub(f)
+                        Dim g = CType(f, AlneFen.frmGlavnica)
+                        g.Opis.EditValue = "Račun" : g.Datum.DateTime = #1/1/2024# : g.Datum_kamate.DateTime = #1/1/2024# : g.Iznos.Value = 1000D
+                        g.pb_spremi.PerformClick()
+                    End Sub, Sub() main.pb_glavnica_nova.PerformClick())
+        Assert.Equal(37.82D + 56.25D, CDec(main.ObracunKamata.EditValue))
+        Assert.DoesNotContain("frmErrorMessage", seen)
     End Sub
 
     <Fact>
