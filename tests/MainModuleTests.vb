@@ -39,6 +39,20 @@ Public Class MainModuleTests
     End Function
 
     <Fact>
+    Public Sub CancelOnTheFirstStartScreenEndsTheStart()
+        IO.Directory.CreateDirectory(DataFolder)
+        Dim seen As New List(Of String)
+        Dim main As New AlneFen.IInterest
+        main.SetDataService(Url)
+        WithDialogs(Sub(f)
+                        seen.Add(f.GetType().Name)
+                        AllButtons(f).First(Function(b) b.Text = "Odustani").PerformClick()
+                    End Sub, Sub() main.Initialize(DataFolder, DataFolder))
+        Assert.Equal({"frmStartInfoScreen"}, seen)
+        Assert.False(JalnoRo.Functions.DBNullBool(AlneFen.Variables.Common.GetSingleValue("interest_config", "startup_passed")))
+    End Sub
+
+    <Fact>
     Public Sub FirstStartCreatesAndUpgradesTheDatabaseAndStopsAtTheLicence()
         Dim seen = FirstStart()
         Assert.Equal("frmStartInfoScreen", seen(0))
