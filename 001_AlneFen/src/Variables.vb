@@ -25,7 +25,7 @@ Friend Module Variables
     Friend SubscriptionDate As Date
     Friend SubscriptionDays As Integer = -1
 
-    ' The error dialog: the support address it mails to (none: mailing is off) and whether it may save the error.
+    ' The error dialog: the support address it mails errors to, and whether it may save them.
     Friend ErrorSupportEmail As String = "podrska@vendor.example"
     Friend ErrorSave As Boolean = True
 
