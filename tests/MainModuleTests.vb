@@ -104,6 +104,16 @@ Public Class MainModuleTests
         Return id
     End Function
 
+    ''' <summary>Adds a principal through its dialog, as a user does.</summary>
+    Private Shared Sub AddPrincipal(ByVal main As AlneFen.frmMainForm, ByVal opis As String, ByVal datum As Date, ByVal iznos As Decimal, Optional ByVal zatvaranje As Integer? = Nothing)
+        WithDialogs(Sub(f)
+                        Dim g = CType(f, AlneFen.frmGlavnica)
+                        g.Opis.EditValue = opis : g.Datum.DateTime = datum : g.Datum_kamate.DateTime = datum : g.Iznos.Value = iznos
+                        If zatvaranje.HasValue Then g.ZatvaranjeID.ID = zatvaranje
+                        g.pb_spremi.PerformClick()
+                    End Sub, Sub() main.pb_glavnica_nova.PerformClick())
+    End Sub
+
     ''' <summary>A new calculation as a user enters it: header, two principals and a payment through their dialogs.</summary>
     Private Shared Sub EnterCalculation(ByVal main As AlneFen.frmMainForm, ByVal rates As Object, Optional ByVal name As String = "Dužnik d.o.o.")
         main.NewItem()
@@ -111,13 +121,8 @@ Public Class MainModuleTests
         main.Naziv.EditValue = name
         main.Datum.DateTime = #12/31/2021#
         main.simulacija_datum.DateTime = #12/31/2021#
-        For Each p In {New With {.Opis = "Račun 1", .Datum = #1/1/2021#, .Iznos = 1000D}, New With {.Opis = "Račun 2", .Datum = #4/1/2021#, .Iznos = 500D}}
-            WithDialogs(Sub(f)
-                            Dim g = CType(f, AlneFen.frmGlavnica)
-                            g.Opis.EditValue = p.Opis : g.Datum.DateTime = p.Datum : g.Datum_kamate.DateTime = p.Datum : g.Iznos.Value = p.Iznos
-                            g.pb_spremi.PerformClick()
-                        End Sub, Sub() main.pb_glavnica_nova.PerformClick())
-        Next
+        AddPrincipal(main, "Račun 1", #1/1/2021#, 1000D)
+        AddPrincipal(main, "Račun 2", #4/1/2021#, 500D)
         WithDialogs(Sub(f)
                         Dim u = CType(f, AlneFen.frmUplata)
                         u.Opis.EditValue = "Uplata" : u.Datum.DateTime = #9/30/2021# : u.Iznos.Value = 300D
@@ -232,14 +237,8 @@ Public Class MainModuleTests
         main.Datum.DateTime = #1/1/2021#
         main.simulacija_datum.DateTime = #1/1/2021#
         main.datum_obracuna_zakljucan.Checked = True
-        For Each p In {New With {.Opis = "Trošak", .Iznos = 50D, .Zatvaranje = costId}, New With {.Opis = "Račun", .Iznos = 1000D, .Zatvaranje = principalId}}
-            WithDialogs(Sub(f)
-                            Dim g = CType(f, AlneFen.frmGlavnica)
-                            g.Opis.EditValue = p.Opis : g.Datum.DateTime = #1/1/2021# : g.Datum_kamate.DateTime = #1/1/2021# : g.Iznos.Value = p.Iznos
-                            g.ZatvaranjeID.ID = p.Zatvaranje
-                            g.pb_spremi.PerformClick()
-                        End Sub, Sub() main.pb_glavnica_nova.PerformClick())
-        Next
+        AddPrincipal(main, "Trošak", #1/1/2021#, 50D, costId)
+        AddPrincipal(main, "Račun", #1/1/2021#, 1000D, principalId)
         WithDialogs(Sub(f)
                         Dim u = CType(f, AlneFen.frmUplata)
                         u.Opis.EditValue = "Uplata" : u.Datum.DateTime = #1/1/2021# : u.Iznos.Value = 60D
@@ -332,11 +331,7 @@ Public Class MainModuleTests
         main.Naziv.EditValue = "Uvezena lista"
         main.Datum.DateTime = #12/31/2024#
         main.simulacija_datum.DateTime = #12/31/2024#
-        WithDialogs(Sub(f)
-                        Dim g = CType(f, AlneFen.frmGlavnica)
-                        g.Opis.EditValue = "Račun" : g.Datum.DateTime = #1/1/2024# : g.Datum_kamate.DateTime = #1/1/2024# : g.Iznos.Value = 1000D
-                        g.pb_spremi.PerformClick()
-                    End Sub, Sub() main.pb_glavnica_nova.PerformClick())
+        AddPrincipal(main, "Račun", #1/1/2024#, 1000D)
         Assert.Equal(37.82D + 56.25D, CDec(main.ObracunKamata.EditValue))
         Assert.DoesNotContain("frmErrorMessage", seen)
     End Sub
