@@ -180,15 +180,6 @@ Namespace DevExpress.LookAndFeel
         Public Property Style As LookAndFeelStyle = LookAndFeelStyle.Skin
     End Class
 
-    Public Class DefaultLookAndFeel
-        Inherits Component
-        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal container As IContainer)
-            container.Add(Me)
-        End Sub
-    End Class
 End Namespace
 
 Namespace DevExpress.Skins

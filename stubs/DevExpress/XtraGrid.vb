@@ -507,7 +507,6 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
     Public Class BandedGridColumn
         Inherits GridColumn
         Public Property OwnerBand As GridBand
-        Public Property RowIndex As Integer
     End Class
 
     Public Class OptionsBand

@@ -22,10 +22,6 @@ Namespace System.Data.SqlServerCe
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal connectionString As String)
-            Me.ConnectionString = connectionString
-        End Sub
-
         ''' <summary>Takes the Data Source of an SQL Server CE connection string; the password and other
         ''' SQL Server CE options have no SQLite counterpart.</summary>
         Public Overrides Property ConnectionString As String
