@@ -3,15 +3,16 @@ Public Class ErrorDialogTests
     <Fact>
     Public Sub ErrorIsMailedThroughOutlook()
         IO.File.Delete(Outlook.Application.MailFile)
+        ' The launcher loads AlneFen from its bytes, so the module has no file location.
+        Dim loaded = Reflection.Assembly.Load(IO.File.ReadAllBytes(GetType(AlneFen.Functions).Assembly.Location))
         Dim shown As String = ""
         WithDialogs(Sub(f)
-                        If TypeOf f Is AlneFen.frmErrorMessage Then
-                            Dim dialog = CType(f, AlneFen.frmErrorMessage)
-                            shown = dialog.ErrorText.Text
-                            dialog.pb_email.PerformClick()
+                        If shown = "" AndAlso f.GetType.Assembly Is loaded AndAlso f.Name = "frmErrorMessage" Then
+                            shown = f.Controls.Find("ErrorText", True)(0).Text
+                            CType(f.Controls.Find("pb_email", True)(0), Button).PerformClick()
                         End If
                         f.Close()
-                    End Sub, Sub() AlneFen.Functions.Message(New InvalidOperationException("Obračun nije spremljen.")))
+                    End Sub, Sub() loaded.GetType("AlneFen.Functions").GetMethod("Message").Invoke(Nothing, {New InvalidOperationException("Obračun nije spremljen."), ""}))
         Assert.Equal("Obračun nije spremljen.", shown)
         Dim mail = IO.File.ReadAllLines(Outlook.Application.MailFile)
         Assert.Equal("To: podrska@vendor.example", mail(0))
