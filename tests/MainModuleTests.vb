@@ -248,16 +248,26 @@ Public Class MainModuleTests
                          Where(Function(r) r.RowState <> DataRowState.Deleted AndAlso CStr(r("vrsta")) = "G" AndAlso CInt(r("dug_pot")) = 1).
                          Select(Function(r) CStr(r("opis")) & " " & CDec(r("iznos")).ToString("0.00", CultureInfo.InvariantCulture)).ToList()
 
+        Dim selectPrincipal = Sub()
+                                  main.pb_zatvaranje.ShowPopup()
+                                  main.ZatvaranjeView.ClearSelection()
+                                  main.ZatvaranjeView.SelectRow(Enumerable.Range(0, main.ZatvaranjeView.RowCount).First(Function(h) main.ZatvaranjeView.GetDataRow(h)("naziv").Equals("Glavnica")))
+                              End Sub
+
         ' Costs first: one day's interest on each (0.01, 0.27) is paid before its principal.
+        Assert.Equal({"Trošak 50.00", "Račun 9.72"}, closed())
+        ' Not yet saved, so its closing rows have no ids: principal up, then back down.
+        selectPrincipal()
+        WithDialogs(Closing(seen), Sub() main.pb_zatvaranje_up.PerformClick())
+        Assert.Equal({"Račun 59.73"}, closed())
+        WithDialogs(Closing(seen), Sub() main.pb_zatvaranje_down.PerformClick())
         Assert.Equal({"Trošak 50.00", "Račun 9.72"}, closed())
 
         main.pb_obracun_spremi.PerformClick()
         main.KamataView.SelectRow(0)
         main.OpenItem()
         ' Principal moved before costs in the closing-order popup: the payment goes to Račun alone.
-        main.pb_zatvaranje.ShowPopup()
-        main.ZatvaranjeView.ClearSelection()
-        main.ZatvaranjeView.SelectRow(Enumerable.Range(0, main.ZatvaranjeView.RowCount).First(Function(h) main.ZatvaranjeView.GetDataRow(h)("naziv").Equals("Glavnica")))
+        selectPrincipal()
         main.pb_zatvaranje_up.PerformClick()
         Assert.Equal({"Račun 59.73"}, closed())
         Assert.DoesNotContain("frmErrorMessage", seen)

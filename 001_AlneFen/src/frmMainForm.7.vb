@@ -59,7 +59,7 @@ Partial Public Class frmMainForm
             ' Only the first selected row is moved.
             Dim selektovanRed As DataRow = ZatvaranjeView.GetDataRow(ZatvaranjeView.GetSelectedRows(0))
             Dim pozicijaID As Integer = CInt(selektovanRed("poz"))
-            Dim obrID As Integer = CInt(selektovanRed("id"))
+            Dim obrID As Integer = CInt(selektovanRed("zatvaranje_id"))
 
             If pozicijaID > 1 Then
                 For Each row As DataRow In ObracunZatvaranjeTB.Rows
@@ -68,7 +68,7 @@ Partial Public Class frmMainForm
                         ' Swap with the neighbour at pozicijaID - 1. For example, the selected row
                         ' at 3 becomes 2 and the row at 2 becomes 3. If no row holds pozicijaID -
                         ' 1, only the selected row moves.
-                        If row("id") = obrID Then
+                        If row("zatvaranje_id") = obrID Then
                             row("poz") = pozicijaID - 1
                         ElseIf row("poz") = pozicijaID - 1 Then
                             row("poz") = pozicijaID
@@ -93,14 +93,14 @@ Partial Public Class frmMainForm
 
             Dim selektovanRed As DataRow = ZatvaranjeView.GetDataRow(ZatvaranjeView.GetSelectedRows(0))
             Dim pozicijaID As Integer = CInt(selektovanRed("poz"))
-            Dim obrID As Integer = CInt(selektovanRed("id"))
+            Dim obrID As Integer = CInt(selektovanRed("zatvaranje_id"))
 
             ' A row at position 10 or higher is not moved down.
             If pozicijaID < 10 Then
                 For Each row As DataRow In ObracunZatvaranjeTB.Rows
                     If row.RowState <> DataRowState.Deleted Then
                         ' Swap with the neighbour at pozicijaID + 1, the mirror of the move up.
-                        If row("id") = obrID Then
+                        If row("zatvaranje_id") = obrID Then
                             row("poz") = pozicijaID + 1
                         ElseIf row("poz") = pozicijaID + 1 Then
                             row("poz") = pozicijaID
@@ -128,7 +128,7 @@ Partial Public Class frmMainForm
         ' Search by id, because the row's visible index may change after the refresh.
         For i As Integer = ZatvaranjeView.DataRowCount - 1 To 0 Step -1
             zatvaranjeRow = ZatvaranjeView.GetDataRow(i)
-            If CInt(zatvaranjeRow("id")) = ID Then
+            If CInt(zatvaranjeRow("zatvaranje_id")) = ID Then
                 ZatvaranjeView.SelectRow(i)
                 ZatvaranjeView.RefreshRow(i)
             End If
