@@ -14,7 +14,7 @@ Friend Module ComObjects
         If found Is Nothing Then
             Dim folder = AppDomain.CurrentDomain.BaseDirectory
             Dim files = IO.Directory.GetFiles(folder, "*.dll").Concat(IO.Directory.GetFiles(folder, "*.exe"))
-            found = FindClass(ProgId, files.Select(AddressOf LoadAssembly).Where(Function(a) a IsNot Nothing))
+            found = FindClass(ProgId, files.Select(AddressOf Assembly.LoadFrom))
         End If
         If found Is Nothing Then Err.Raise(429)
         Return Activator.CreateInstance(found)
@@ -22,29 +22,13 @@ Friend Module ComObjects
 
     Private Function FindClass(ByVal ProgId As String, ByVal assemblies As IEnumerable(Of Assembly)) As Type
         For Each candidate In assemblies
-            For Each found In ClassesOf(candidate)
+            For Each found In candidate.GetTypes().Where(Function(t) t.IsClass)
                 Dim attribute = found.GetCustomAttribute(Of ProgIdAttribute)()
                 If String.Equals(found.FullName, ProgId, StringComparison.OrdinalIgnoreCase) OrElse
                    (attribute IsNot Nothing AndAlso String.Equals(attribute.Value, ProgId, StringComparison.OrdinalIgnoreCase)) Then Return found
             Next
         Next
         Return Nothing
-    End Function
-
-    Private Function ClassesOf(ByVal candidate As Assembly) As IEnumerable(Of Type)
-        Try
-            Return candidate.GetTypes().Where(Function(t) t.IsClass)
-        Catch ex As ReflectionTypeLoadException
-            Return ex.Types.Where(Function(t) t IsNot Nothing AndAlso t.IsClass)
-        End Try
-    End Function
-
-    Private Function LoadAssembly(ByVal file As String) As Assembly
-        Try
-            Return Assembly.LoadFrom(file)
-        Catch ex As BadImageFormatException
-            Return Nothing
-        End Try
     End Function
 
 End Module
