@@ -19,9 +19,11 @@ Friend Module DatabaseUpgrade
         If File.Exists(Variables.DatabasePath) Then Exit Sub
 
         Dim sdfFile As String = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & ".AlneFenData.sdf"
-        Dim stream As Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(sdfFile)
-        Dim res(CInt(stream.Length)) As Byte
-        stream.Read(res, 0, CInt(stream.Length))
+        Dim res() As Byte
+        Using stream As Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(sdfFile)
+            ReDim res(CInt(stream.Length) - 1)
+            stream.Read(res, 0, CInt(stream.Length))
+        End Using
 
         File.WriteAllBytes(Variables.DatabasePath, res)
 
@@ -85,10 +87,12 @@ Friend Module DatabaseUpgrade
                     Common.BeginTransaction()
 
                     'uradi sve sto je potrebno
-                    Upgrade(DbC, sToUpgradeToVersion)
-
-                    'commit transakcije
-                    Common.CommitTransaction()
+                    If Upgrade(DbC, sToUpgradeToVersion) Then
+                        'commit transakcije
+                        Common.CommitTransaction()
+                    Else
+                        Common.RollbackTransaction()
+                    End If
 
                 Catch ex As Exception
                     Common.RollbackTransaction()
