@@ -140,7 +140,7 @@ Module Functions
 
         If ActionMode = eActionMode.INSERT Then
             MTable.ImportRow(Table.Rows(0))
-            Return MTable.Rows(0)
+            Return MTable.Rows(MTable.Rows.Count - 1)
         Else
             For Each AColumn As DataColumn In CurrentRow.Table.Columns
                 If Table.Columns(AColumn.ColumnName) IsNot Nothing Then
@@ -176,6 +176,7 @@ Module Functions
             Return -1
         Catch ex As Exception
             Message(ex)
+            Return -1
         End Try
     End Function
 
@@ -193,6 +194,7 @@ Module Functions
             For Each IndexRow As Integer In View.GetSelectedRows()
                 i = IndexRow
                 Row = View.GetDataRow(i)
+                If Row Is Nothing Then Continue For
                 ReDim Preserve Result(j)
                 Result(j) = Row(FieldName).ToString
                 j += 1
