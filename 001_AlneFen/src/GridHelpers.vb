@@ -221,9 +221,11 @@ Public Module GridHelpers
     Dim RowHandle As Integer
     For Each RowHandle In View.GetSelectedRows()
       Row = View.GetDataRow(RowHandle)
-      ReDim Preserve Ids(Counter)
-      Ids(Counter) = CInt(Row(FieldName))
-      Counter += 1
+      If Row IsNot Nothing Then
+        ReDim Preserve Ids(Counter)
+        Ids(Counter) = CInt(Row(FieldName))
+        Counter += 1
+      End If
     Next RowHandle
     Return Ids
   End Function
