@@ -133,20 +133,23 @@ Public Module Helpers
   ''' </summary>
   Public Function ReadFileFromWeb(ByVal FileName As String) As String
     Try
-      Dim wc As New WebClient, fReturn As System.IO.Stream, row As String
-      wc.Headers.Add("user-agent", "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.2; .NET CLR 1.0.3705;)")
-      fReturn = wc.OpenRead("http://interest.example/" & FileName)
-      Dim sr As New IO.StreamReader(fReturn)
-      Dim text As String = ""
-      row = sr.ReadLine()
-      While Not row Is Nothing
-        If Not row.Trim.Equals("") Then
-          text += row
-        End If
-        row = sr.ReadLine()
-      End While
-      fReturn.Close()
-      Return text
+      Using wc As New WebClient
+        Dim fReturn As System.IO.Stream, row As String
+        wc.Headers.Add("user-agent", "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.2; .NET CLR 1.0.3705;)")
+        fReturn = wc.OpenRead("http://interest.example/" & FileName)
+        Using sr As New IO.StreamReader(fReturn)
+          Dim text As String = ""
+          row = sr.ReadLine()
+          While Not row Is Nothing
+            If Not row.Trim.Equals("") Then
+              text += row
+            End If
+            row = sr.ReadLine()
+          End While
+          fReturn.Close()
+          Return text
+        End Using
+      End Using
     Catch ex As Net.HttpListenerException
       Console.WriteLine("Error accessing site " & ex.Message)
       Return Nothing
