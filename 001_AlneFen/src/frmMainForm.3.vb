@@ -102,10 +102,6 @@ Partial Public Class frmMainForm
             ' only after all data is in place, just before recalculation.
             ObracunInitialized = False
 
-            ' Silent mode loads and recalculates the data without switching panels or toolbar
-            ' buttons.
-            If Not SilentMode Then _MainScreen = eMainScreen.OBRACUN
-
             Select Case ActionMode
                 Case eActionMode.INSERT
                     'Add
@@ -124,19 +120,6 @@ Partial Public Class frmMainForm
 
 
             'Nakon odredivanja ID-a, punimo podatke
-            If Not SilentMode Then
-                Me.PanelLista.Visible = False
-                Me.PanelObracun.Visible = True
-
-                Me.pb_obracun_novi.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
-                Me.pb_obracun_otvori.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
-                Me.pb_obracun_obrisi.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
-                Me.pb_postavke.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
-                Me.pb_obracun_spremi.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
-                Me.pb_obracun_zatvori.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
-                Me.pb_obracun_rekalkuliraj.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
-            End If
-
             'Popunjavamo KamataGlava
             Me.KamataGlava.Properties.DataSource = Common.GetDataTable("SELECT id, naziv FROM interest_kamata_glava ORDER BY naziv")
 
@@ -157,6 +140,23 @@ Partial Public Class frmMainForm
                 ' The new row is not added to the table here. SaveObracun adds it only when
                 ' saving.
                 GlavaRow = ObracunGlavaTB.NewRow()
+            End If
+
+            ' Silent mode loads and recalculates the data without switching panels or toolbar
+            ' buttons.
+            If Not SilentMode Then _MainScreen = eMainScreen.OBRACUN
+
+            If Not SilentMode Then
+                Me.PanelLista.Visible = False
+                Me.PanelObracun.Visible = True
+
+                Me.pb_obracun_novi.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+                Me.pb_obracun_otvori.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+                Me.pb_obracun_obrisi.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+                Me.pb_postavke.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+                Me.pb_obracun_spremi.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
+                Me.pb_obracun_zatvori.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
+                Me.pb_obracun_rekalkuliraj.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
             End If
 
             Me.KamataGlava.EditValue = GlavaRow("kamata_glava_id")
@@ -298,6 +298,7 @@ Partial Public Class frmMainForm
 
         Dim NewGlavaSelectedRow As DataRow
         Dim CurrentGlavaSelectedRow As DataRow
+        Dim NovaGlava As Boolean = (ObracunGlavaID <= 0)
 
         Try
 
@@ -398,6 +399,7 @@ Partial Public Class frmMainForm
 
 
             Common.CommitTransaction()
+            NovaGlava = False
 
 
             Select Case ActionMode
@@ -446,6 +448,10 @@ Partial Public Class frmMainForm
 
         Catch ex As Exception
             Common.RollbackTransaction()
+            If NovaGlava Then
+                ObracunGlavaID = 0
+                Me.ObracunGlavaTB.Rows.Clear()
+            End If
             Message(ex, "")
             Return False
         End Try
