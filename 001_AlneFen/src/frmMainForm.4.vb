@@ -329,7 +329,7 @@ Partial Public Class frmMainForm
 			KamataIznos = 0
 			UplataFake = False
 			KamataOpis = ""
-			DatumSimulacije = simulacija_datum.DateTime
+			DatumSimulacije = GetDatumSimulacije()
 			UplataOpis = ""
 
 			SetStavkaVirtualID()
