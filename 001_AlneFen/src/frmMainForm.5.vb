@@ -272,7 +272,7 @@ Partial Public Class frmMainForm
                                 newRow = rptObracun.RptDataSet.Tables("obracun").NewRow
                                 newRow("obracun_id") = Me.ObracunGlavaID
                                 newRow("obracun_naziv") = obracun_Naziv
-                                newRow("obracun_datum") = IIf(dt_obracun.HasValue, dt_obracun.Value, DBNull.Value)
+                                newRow("obracun_datum") = If(dt_obracun.HasValue, CObj(dt_obracun.Value), DBNull.Value)
                                 newRow("obracun_duznik_naziv") = obracun_DuznikNaziv
                                 newRow("obracun_duznik_adresa") = obracun_DuznikAdresa
                                 newRow("obracun_duznik_mjesto") = obracun_DuznikMjesto
@@ -312,7 +312,7 @@ Partial Public Class frmMainForm
                             newRow = rptObracun.RptDataSet.Tables("obracun").NewRow
                             newRow("obracun_id") = Me.ObracunGlavaID
                             newRow("obracun_naziv") = obracun_Naziv
-                            newRow("obracun_datum") = IIf(dt_obracun.HasValue, dt_obracun.Value, DBNull.Value)
+                            newRow("obracun_datum") = If(dt_obracun.HasValue, CObj(dt_obracun.Value), DBNull.Value)
                             newRow("obracun_duznik_naziv") = obracun_DuznikNaziv
                             newRow("obracun_duznik_adresa") = obracun_DuznikAdresa
                             newRow("obracun_duznik_mjesto") = obracun_DuznikMjesto
