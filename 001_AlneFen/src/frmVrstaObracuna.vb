@@ -119,18 +119,19 @@ Public Class frmVrstaObracuna
 
     Private Sub NovaStopa()
         Try
-            Dim frm As New frmVrstaObracunaStopa
-            frm.Datum.DateTime = Now.Date
-            frm.Stopa.Value = 0
+            Using frm As New frmVrstaObracunaStopa
+                frm.Datum.DateTime = Now.Date
+                frm.Stopa.Value = 0
 
-            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                Dim dr As DataRow = KamataTB.NewRow
-                dr("datum") = frm.Datum.DateTime
-                dr("stopa") = frm.Stopa.Value
-                dr("oznaka") = frm.Oznaka.EditValue
-                dr("tip") = frm.Tip.EditValue
-                KamataTB.Rows.Add(dr)
-            End If
+                If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    Dim dr As DataRow = KamataTB.NewRow
+                    dr("datum") = frm.Datum.DateTime
+                    dr("stopa") = frm.Stopa.Value
+                    dr("oznaka") = frm.Oznaka.EditValue
+                    dr("tip") = frm.Tip.EditValue
+                    KamataTB.Rows.Add(dr)
+                End If
+            End Using
 
         Catch ex As Exception
             Message(ex, "")
@@ -144,18 +145,19 @@ Public Class frmVrstaObracuna
             ' Only the first selected row is edited.
             Dim dr As DataRow = StavkaView.GetDataRow(StavkaView.GetSelectedRows(0))
 
-            Dim frm As New frmVrstaObracunaStopa
-            frm.Datum.DateTime = CDate(dr("datum"))
-            frm.Stopa.Value = CDec(dr("stopa"))
-            frm.Oznaka.EditValue = dr("oznaka")
-            frm.Tip.EditValue = dr("tip")
+            Using frm As New frmVrstaObracunaStopa
+                frm.Datum.DateTime = CDate(dr("datum"))
+                frm.Stopa.Value = CDec(dr("stopa"))
+                frm.Oznaka.EditValue = dr("oznaka")
+                frm.Tip.EditValue = dr("tip")
 
-            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                dr("datum") = frm.Datum.DateTime
-                dr("stopa") = frm.Stopa.Value
-                dr("oznaka") = frm.Oznaka.EditValue
-                dr("tip") = frm.Tip.EditValue
-            End If
+                If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    dr("datum") = frm.Datum.DateTime
+                    dr("stopa") = frm.Stopa.Value
+                    dr("oznaka") = frm.Oznaka.EditValue
+                    dr("tip") = frm.Tip.EditValue
+                End If
+            End Using
 
         Catch ex As Exception
             Message(ex, "")
