@@ -103,7 +103,11 @@ Public Class xBandedGridView
                 v1 = CType(GridControl.DefaultView, DevExpress.XtraGrid.Views.Grid.GridView)
 
                 'detail view
-                r2 = (CType(v1.GetDetailView(v1.GetSelectedRows(0), 0), DevExpress.XtraGrid.Views.Grid.GridView)).GetSelectedRows(0)
+                Dim masterRows() As Integer = v1.GetSelectedRows()
+                If masterRows Is Nothing OrElse masterRows.Length = 0 Then Exit Sub
+                Dim detailRows() As Integer = (CType(v1.GetDetailView(masterRows(0), 0), DevExpress.XtraGrid.Views.Grid.GridView)).GetSelectedRows()
+                If detailRows Is Nothing OrElse detailRows.Length = 0 Then Exit Sub
+                r2 = detailRows(0)
 
             End If
             ' A negative handle is not a data row, so nothing is deleted.
