@@ -45,17 +45,18 @@ Public Class xSpaceLabel
             Exit Sub
         End If
 
-        Dim brush As New SolidBrush(Me.ForeColor)
-        Dim pointwidth As Integer = CInt(g.MeasureString(".", Font, width).Width)
+        Using brush As New SolidBrush(Me.ForeColor)
+            Dim pointwidth As Integer = CInt(g.MeasureString(".", Font, width).Width)
 
-        Dim dotcount As Integer = CInt(Math.Floor(emptywidth / pointwidth))
+            Dim dotcount As Integer = CInt(Math.Floor(emptywidth / pointwidth))
 
-        If dotcount < 0 Then
-            MyBase.OnPaint(e)
-            Exit Sub
-        End If
+            If dotcount < 0 Then
+                MyBase.OnPaint(e)
+                Exit Sub
+            End If
 
-        g.DrawString(Text & Space(dotcount).Replace("  ", " ."), Font, New SolidBrush(Me.ForeColor), 0, 0)
+            g.DrawString(Text & Space(dotcount).Replace("  ", " ."), Font, brush, 0, 0)
+        End Using
 
     End Sub
 
