@@ -102,6 +102,7 @@ Public Module Functions
 
         ' Dependencies of the main module live in the data folder, outside the launcher's own
         ' probing path.
+        RemoveHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf MyResolveEventHandler
         AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf MyResolveEventHandler
 
         Application.DoEvents()
