@@ -280,10 +280,16 @@ Public Class Updater
 
     Private Sub GetUpdateContentCompleted(ByVal sender As Object, ByVal e As DataService.GetUpdateContentCompletedEventArgs)
         _UpdateError = e.Error
+        If Not e.Error Is Nothing Then
+            ProgressText("Update unsuccessful.")
+            Downloading = False
+            Exit Sub
+        End If
         If Downloading Then
             Dim tResultNode As Xml.XmlNode = e.Result
             If tResultNode Is Nothing Then
                 ProgressText("Update unsuccessful.")
+                Downloading = False
                 Exit Sub
             End If
             Dim tFileNode As Xml.XmlNode = Nothing
@@ -320,6 +326,9 @@ Public Class Updater
                     tUFAR = New UserFileAccessRights(InstalationPath & FilePrefix & tFile.Name)
                     If Not tUFAR.canWrite Then
                         MsgBox("File " & tFile.Name & " cannot be overwriten. Current user does not have rights.")
+                        _UpdateError = New UnauthorizedAccessException("File " & tFile.Name & " cannot be overwriten. Current user does not have rights.")
+                        Downloading = False
+                        Exit Sub
                     End If
                 End If
             Next
@@ -330,6 +339,9 @@ Public Class Updater
                 Next
             Catch ex As Exception
                 MsgBox(ex.Message)
+                _UpdateError = ex
+                Downloading = False
+                Exit Sub
             End Try
 
             ResultNode = tResultNode
