@@ -16,8 +16,9 @@ Friend Module Functions
 
         Dim XMLDoc As New System.Xml.XmlDocument
         Dim ResourceName As String = Assembly.GetExecutingAssembly.GetName.Name & ".Strings.xml"
-        Dim xmlStream As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream(ResourceName)
-        XMLDoc.Load(xmlStream)
+        Using xmlStream As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream(ResourceName)
+            XMLDoc.Load(xmlStream)
+        End Using
 
         ' A new table is built on each call, so reloading replaces the texts instead of adding
         ' duplicates.
@@ -135,15 +136,16 @@ NextProduct:
     End Function
 
     Friend Function ShowMessage(ByVal MessageText As String, Optional ByVal Title As String = "") As DialogResult
-        Dim FM As New frmMessage
-        Dim FC As String
-        FC = Trim(Title)
-        ' A blank or whitespace-only title falls back to AppName.
-        If FC = "" Then FC = AppName
+        Using FM As New frmMessage
+            Dim FC As String
+            FC = Trim(Title)
+            ' A blank or whitespace-only title falls back to AppName.
+            If FC = "" Then FC = AppName
 
-        FM.Title = FC
-        FM.MessageText = MessageText
-        Return FM.ShowDialog()
+            FM.Title = FC
+            FM.MessageText = MessageText
+            Return FM.ShowDialog()
+        End Using
 
     End Function
 
