@@ -42,20 +42,20 @@ Public Class AccessClientLayer
       Me.Password = Password
     End Sub
     Public Overrides Function ToString() As String
-      Dim ConnectionString As String = ""
+      Dim ConnectionString As New Common.DbConnectionStringBuilder()
       If Provider <> "" Then
-        ConnectionString = ConnectionString + "Provider=" + Provider + ";"
+        ConnectionString("Provider") = Provider
       End If
       If DataSource <> "" Then
-        ConnectionString = ConnectionString + "Data Source=" + DataSource + ";"
+        ConnectionString("Data Source") = DataSource
       End If
       If Username <> "" Then
-        ConnectionString = ConnectionString + "User ID=" + Username + ";"
+        ConnectionString("User ID") = Username
       End If
       If Password <> "" Then
-        ConnectionString = ConnectionString + "Password=" + Password + ";"
+        ConnectionString("Password") = Password
       End If
-      Return ConnectionString
+      Return ConnectionString.ConnectionString & If(ConnectionString.Count > 0, ";", "")
     End Function
   End Class
   Public Event OnTrace(ByVal sender As Object, ByVal e As EventArgs, ByVal sql As String)
@@ -186,7 +186,7 @@ Public Class AccessClientLayer
     _Connection.Open()
   End Sub
   Public Function CreateDataAdapter() As OleDbDataAdapter
-    Return New OleDbDataAdapter("", _Connection)
+    Return New OleDbDataAdapter(CreateCommand())
   End Function
   Public Function GetTableList() As DataTable
     Dim sql As String = "SELECT table_name FROM user_tables ORDER BY table_name"
@@ -438,6 +438,8 @@ Public Class AccessClientLayer
     Dim FieldsSring As String = ""
     Dim ValuesString As String = ""
     Dim bln As Boolean = True
+    Dim OrigReadOnly(TB.Columns.Count - 1) As Boolean
+    For i As Integer = 0 To TB.Columns.Count - 1 : OrigReadOnly(i) = TB.Columns(i).ReadOnly : Next
 
     If Not ExcludedFields Is Nothing AndAlso ExcludedFields.Length > 0 Then
       For Each TBColumn As DataColumn In TB.Columns
@@ -462,92 +464,107 @@ Public Class AccessClientLayer
       Next
     End If
 
-    For Each TBRow As DataRow In TB.Rows
-      SQL = "" : FieldsSring = "" : ValuesString = ""
-      If OnlyDeleted = False AndAlso TBRow.RowState = DataRowState.Added Then
-        Dim params(100) As OleDbParameter
-        Dim nParam As Integer = -1
-        For Each TBColumn As DataColumn In TB.Columns
-          bln = True
-          If TBColumn.ReadOnly Then bln = False
-          If bln AndAlso PrimaryKeyName <> "" Then
-            If PrimaryKeyName.ToLower = TBColumn.ColumnName.ToLower Then
-              If TypeOf TBRow(TBColumn) Is DBNull Then bln = False
+    Try
+      For Each TBRow As DataRow In TB.Rows
+        SQL = "" : FieldsSring = "" : ValuesString = ""
+        If OnlyDeleted = False AndAlso TBRow.RowState = DataRowState.Added Then
+          Dim params(100) As OleDbParameter
+          Dim nParam As Integer = -1
+          For Each TBColumn As DataColumn In TB.Columns
+            bln = True
+            If TBColumn.ReadOnly Then bln = False
+            If bln AndAlso PrimaryKeyName <> "" Then
+              If PrimaryKeyName.ToLower = TBColumn.ColumnName.ToLower Then
+                If TypeOf TBRow(TBColumn) Is DBNull Then bln = False
+              End If
             End If
-          End If
-          If bln Then
-            FieldsSring = FieldsSring + "," + TBColumn.ColumnName
-            ValuesString = ValuesString + "," + paramID + TBColumn.ColumnName
-            nParam += 1
-            If TBColumn.DataType.Equals(GetType(Decimal)) OrElse _
-               TBColumn.DataType.Equals(GetType(Short)) OrElse _
-               TBColumn.DataType.Equals(GetType(Integer)) OrElse _
-               TBColumn.DataType.Equals(GetType(Long)) OrElse _
-               TBColumn.DataType.Equals(GetType(Double)) Then
-              params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Currency)
-            ElseIf TBColumn.DataType.Equals(GetType(String)) Then
-              params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.VarChar)
-            ElseIf TBColumn.DataType.Equals(GetType(Date)) Then
-              params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Date)
-            ElseIf TBColumn.DataType.Equals(GetType(Boolean)) Then
-              params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Boolean)
+            If bln Then
+              FieldsSring = FieldsSring + "," + TBColumn.ColumnName
+              ValuesString = ValuesString + "," + paramID + TBColumn.ColumnName
+              nParam += 1
+              If TBColumn.DataType.Equals(GetType(Decimal)) OrElse _
+                 TBColumn.DataType.Equals(GetType(Short)) OrElse _
+                 TBColumn.DataType.Equals(GetType(Integer)) OrElse _
+                 TBColumn.DataType.Equals(GetType(Long)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Currency)
+              ElseIf TBColumn.DataType.Equals(GetType(Double)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Double)
+              ElseIf TBColumn.DataType.Equals(GetType(String)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.VarWChar)
+              ElseIf TBColumn.DataType.Equals(GetType(Date)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Date)
+              ElseIf TBColumn.DataType.Equals(GetType(Boolean)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Boolean)
+              Else
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, TBRow(TBColumn))
+              End If
+              params(nParam).Value = TBRow(TBColumn)
             End If
-            params(nParam).Value = TBRow(TBColumn)
-          End If
-        Next
-        nParam += 1
+          Next
+          nParam += 1
 
-        SQL = "INSERT INTO " + TableName + "(" + Mid(FieldsSring, 2) + ") VALUES (" + Mid(ValuesString, 2) + ")"
-        ExecuteSQL(SQL, params)
+          SQL = "INSERT INTO " + TableName + "(" + Mid(FieldsSring, 2) + ") VALUES (" + Mid(ValuesString, 2) + ")"
+          ExecuteSQL(SQL, params)
 
-        Dim TB1 As DataTable = GetDataTable("SELECT @@Identity")
-        If Not TB1 Is Nothing Then TBRow(PrimaryKeyName) = TB1.Rows(0)(0)
-      ElseIf OnlyDeleted = False AndAlso TBRow.RowState = DataRowState.Modified AndAlso _
-            PrimaryKeyName <> "" Then
-        Dim params(100) As OleDbParameter
-        Dim nParam As Integer = -1
-        For Each TBColumn As DataColumn In TB.Columns
-          bln = True
-          If TBColumn.ReadOnly Then bln = False
-          If bln AndAlso PrimaryKeyName <> "" Then
-            If PrimaryKeyName.ToLower = TBColumn.ColumnName.ToLower Then
-              If TypeOf TBRow(TBColumn) Is DBNull Then bln = False
-            End If
+          Dim TB1 As DataTable = GetDataTable("SELECT @@Identity")
+          If Not TB1 Is Nothing Then
+            Dim KeyReadOnly As Boolean = TB.Columns(PrimaryKeyName).ReadOnly
+            TB.Columns(PrimaryKeyName).ReadOnly = False
+            TBRow(PrimaryKeyName) = TB1.Rows(0)(0)
+            TB.Columns(PrimaryKeyName).ReadOnly = KeyReadOnly
           End If
-          If TBColumn.ReadOnly = False And Not PrimaryKeyName.ToLower = TBColumn.ColumnName.ToLower Then
-            If PrimaryKeyName.ToLower <> TBColumn.ColumnName.ToLower Then
-              FieldsSring = FieldsSring + "," + TBColumn.ColumnName + "=" + paramID + TBColumn.ColumnName
+        ElseIf OnlyDeleted = False AndAlso TBRow.RowState = DataRowState.Modified AndAlso _
+              PrimaryKeyName <> "" Then
+          Dim params(100) As OleDbParameter
+          Dim nParam As Integer = -1
+          For Each TBColumn As DataColumn In TB.Columns
+            bln = True
+            If TBColumn.ReadOnly Then bln = False
+            If bln AndAlso PrimaryKeyName <> "" Then
+              If PrimaryKeyName.ToLower = TBColumn.ColumnName.ToLower Then
+                If TypeOf TBRow(TBColumn) Is DBNull Then bln = False
+              End If
             End If
-            nParam += 1
-            If TBColumn.DataType.Equals(GetType(Decimal)) OrElse _
-              TBColumn.DataType.Equals(GetType(Short)) OrElse _
-               TBColumn.DataType.Equals(GetType(Integer)) OrElse _
-               TBColumn.DataType.Equals(GetType(Long)) OrElse _
-               TBColumn.DataType.Equals(GetType(Double)) Then
-              params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Currency)
-            ElseIf TBColumn.DataType.Equals(GetType(String)) Then
-              params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.VarChar)
-            ElseIf TBColumn.DataType.Equals(GetType(Date)) Then
-              params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Date)
-            ElseIf TBColumn.DataType.Equals(GetType(Boolean)) Then
-              params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Boolean)
+            If TBColumn.ReadOnly = False And Not PrimaryKeyName.ToLower = TBColumn.ColumnName.ToLower Then
+              If PrimaryKeyName.ToLower <> TBColumn.ColumnName.ToLower Then
+                FieldsSring = FieldsSring + "," + TBColumn.ColumnName + "=" + paramID + TBColumn.ColumnName
+              End If
+              nParam += 1
+              If TBColumn.DataType.Equals(GetType(Decimal)) OrElse _
+                TBColumn.DataType.Equals(GetType(Short)) OrElse _
+                 TBColumn.DataType.Equals(GetType(Integer)) OrElse _
+                 TBColumn.DataType.Equals(GetType(Long)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Currency)
+              ElseIf TBColumn.DataType.Equals(GetType(Double)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Double)
+              ElseIf TBColumn.DataType.Equals(GetType(String)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.VarWChar)
+              ElseIf TBColumn.DataType.Equals(GetType(Date)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Date)
+              ElseIf TBColumn.DataType.Equals(GetType(Boolean)) Then
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, OleDbType.Boolean)
+              Else
+                params(nParam) = New OleDbParameter(paramID + TBColumn.ColumnName, TBRow(TBColumn))
+              End If
+              params(nParam).Value = TBRow(TBColumn)
             End If
-            params(nParam).Value = TBRow(TBColumn)
-          End If
-        Next
-        params(nParam + 1) = New OleDbParameter(paramID + PrimaryKeyName, OleDbType.BigInt)
-        params(nParam + 1).Value = TBRow(PrimaryKeyName)
+          Next
+          params(nParam + 1) = New OleDbParameter(paramID + PrimaryKeyName, OleDbType.BigInt)
+          params(nParam + 1).Value = TBRow(PrimaryKeyName)
 
-        SQL = "UPDATE " + TableName + " SET " + Mid(FieldsSring, 2) + " WHERE " + PrimaryKeyName + "=" + paramID + PrimaryKeyName
-        ExecuteSQL(SQL, params)
-      ElseIf TBRow.RowState = DataRowState.Deleted AndAlso PrimaryKeyName <> "" AndAlso Not TypeOf TBRow(PrimaryKeyName, DataRowVersion.Original) Is DBNull Then
-        Dim params(0) As OleDbParameter
-        params(0) = New OleDbParameter(paramID + PrimaryKeyName, OleDbType.BigInt)
-        params(0).Value = TBRow(PrimaryKeyName, DataRowVersion.Original)
-        SQL = "DELETE FROM " + TableName + " WHERE " + PrimaryKeyName + "=" + paramID + PrimaryKeyName
-        ExecuteSQL(SQL, params)
-      End If
-    Next
+          SQL = "UPDATE " + TableName + " SET " + Mid(FieldsSring, 2) + " WHERE " + PrimaryKeyName + "=" + paramID + PrimaryKeyName
+          ExecuteSQL(SQL, params)
+        ElseIf TBRow.RowState = DataRowState.Deleted AndAlso PrimaryKeyName <> "" AndAlso Not TypeOf TBRow(PrimaryKeyName, DataRowVersion.Original) Is DBNull Then
+          Dim params(0) As OleDbParameter
+          params(0) = New OleDbParameter(paramID + PrimaryKeyName, OleDbType.BigInt)
+          params(0).Value = TBRow(PrimaryKeyName, DataRowVersion.Original)
+          SQL = "DELETE FROM " + TableName + " WHERE " + PrimaryKeyName + "=" + paramID + PrimaryKeyName
+          ExecuteSQL(SQL, params)
+        End If
+      Next
+    Finally
+      For i As Integer = 0 To OrigReadOnly.Length - 1 : TB.Columns(i).ReadOnly = OrigReadOnly(i) : Next
+    End Try
 
     Return True
   End Function
