@@ -264,6 +264,7 @@ Public Class DatabaseLayer
         Disconnect()
 
         Open()
+        Return State = ConnectionState.Open
     End Function
 
     ''' <summary>
@@ -340,6 +341,7 @@ Public Class DatabaseLayer
 
     Public Function Disconnect() As Boolean
         Close()
+        Return True
 
     End Function
 
@@ -423,7 +425,7 @@ Public Class DatabaseLayer
                     Return "TO_DATE('" & Format(DateValue(Value), "dd.MM.yyyy") & "','" & "dd.mm.yyyy')"
                 Else
                     ' Oracle "hh24" corresponds to .NET "HH", the 24-hour clock.
-                    Return "TO_DATE('" & Format(DateValue(Value), "dd.MM.yyyy HH:mm:ss") & "','" & "dd.mm.yyyy hh24:mi:ss')"
+                    Return "TO_DATE('" & Format(CDate(Value), "dd.MM.yyyy HH:mm:ss") & "','" & "dd.mm.yyyy hh24:mi:ss')"
                 End If
             Else
                 Return "NULL"
@@ -1171,13 +1173,13 @@ Public Class DatabaseLayer
     ''' pokud vlozeni nebo prepsani korektni, vraci (trim) orezanou hodnotu - vyrovnani velikosti promenne foString().</remarks>
     Public Function UpdateDataTable(ByVal TableName As String, ByRef TB As DataTable, Optional ByVal PrimaryKeyName As String = "id", Optional ByVal ExcludedFields() As String = Nothing, Optional ByVal IncludedFields() As String = Nothing, Optional ByVal OnlyDeleted As Boolean = False) As Boolean
         If _DatabaseType = eDatabaseType.SQLSERVER Then
-            Return _SQLClient.UpdateDataTable(TableName, TB, PrimaryKeyName, ExcludedFields, IncludedFields, False)
+            Return _SQLClient.UpdateDataTable(TableName, TB, PrimaryKeyName, ExcludedFields, IncludedFields, OnlyDeleted)
         ElseIf _DatabaseType = eDatabaseType.SQLSERVERCE Then
-            Return _SQLClientCE.UpdateDataTable(TableName, TB, PrimaryKeyName, ExcludedFields, IncludedFields, False)
+            Return _SQLClientCE.UpdateDataTable(TableName, TB, PrimaryKeyName, ExcludedFields, IncludedFields, OnlyDeleted)
         ElseIf _DatabaseType = eDatabaseType.ACCESS Then
-            Return _Access.UpdateDataTable(TableName, TB, PrimaryKeyName, ExcludedFields, IncludedFields, False)
+            Return _Access.UpdateDataTable(TableName, TB, PrimaryKeyName, ExcludedFields, IncludedFields, OnlyDeleted)
         Else
-            Return _Oracle.UpdateDataTable(TableName, TB, PrimaryKeyName, ExcludedFields, IncludedFields, False)
+            Return _Oracle.UpdateDataTable(TableName, TB, PrimaryKeyName, ExcludedFields, IncludedFields, OnlyDeleted)
         End If
 
     End Function
@@ -1491,6 +1493,7 @@ Public Class DatabaseLayer
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
 
         If Not Me.disposedValue Then
+            If disposing Then Close()
         End If
         Me.disposedValue = True
     End Sub
