@@ -217,7 +217,7 @@ Public Class OracleClientLayer
     End Sub
 
     Public Function CreateDataAdapter() As OracleDataAdapter
-        Return New OracleDataAdapter("", _Connection)
+        Return New OracleDataAdapter(CreateCommand())
     End Function
 
     Public Function GetTableList() As DataTable
@@ -535,6 +535,10 @@ Public Class OracleClientLayer
         Dim Fields As String = "" ' Lista polja kod INSERTA
         Dim Values As String = "" ' Lista vrijednosti kod INSERTA
         Dim AddField As Boolean = True
+        Dim OriginalReadOnly(TB.Columns.Count - 1) As Boolean
+        For j As Integer = 0 To TB.Columns.Count - 1
+            OriginalReadOnly(j) = TB.Columns(j).ReadOnly
+        Next
 
         'Blokiraj polja ciji nazivi se pojavljuju u listi ExcludedFields
         If ExcludedFields IsNot Nothing AndAlso ExcludedFields.Length > 0 Then
@@ -564,120 +568,137 @@ Public Class OracleClientLayer
 
         ' Row states are not reset here, so calling this again on the same table writes the same
         ' rows again.
-        For Each dr As DataRow In TB.Rows
+        Try
+            For Each dr As DataRow In TB.Rows
 
-            SQL = ""
-            Fields = ""
-            Values = ""
+                SQL = ""
+                Fields = ""
+                Values = ""
 
-            If Not OnlyDeleted AndAlso dr.RowState = DataRowState.Added Then
-                'radimo insert
+                If Not OnlyDeleted AndAlso dr.RowState = DataRowState.Added Then
+                    'radimo insert
 
-                Dim InsertParameters(100) As OracleParameter
-                Dim i As Integer = -1
+                    Dim InsertParameters(100) As OracleParameter
+                    Dim i As Integer = -1
 
-                For Each col As DataColumn In TB.Columns
-                    AddField = True
-                    If col.ReadOnly Then AddField = False
-                    ' A key column still holding DBNull is left out of the INSERT, so the database
-                    ' supplies the key. RETURNING then reads it back into param_out.
-                    If AddField AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = col.ColumnName.ToLower AndAlso TypeOf dr(col) Is DBNull Then AddField = False
+                    For Each col As DataColumn In TB.Columns
+                        AddField = True
+                        If col.ReadOnly Then AddField = False
+                        ' A key column still holding DBNull is left out of the INSERT, so the database
+                        ' supplies the key. RETURNING then reads it back into param_out.
+                        If AddField AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = col.ColumnName.ToLower AndAlso TypeOf dr(col) Is DBNull Then AddField = False
 
-                    If AddField Then
-                        Fields = Fields + "," + col.ColumnName
-                        Values = Values + "," + paramStart + col.ColumnName
-                        i = i + 1
+                        If AddField Then
+                            Fields = Fields + "," + col.ColumnName
+                            Values = Values + "," + paramStart + col.ColumnName
+                            i = i + 1
 
-                        If col.DataType.Equals(GetType(Decimal)) OrElse _
-                           col.DataType.Equals(GetType(Short)) OrElse _
-                           col.DataType.Equals(GetType(Integer)) OrElse _
-                           col.DataType.Equals(GetType(Long)) OrElse _
-                           col.DataType.Equals(GetType(Double)) Then
-                            InsertParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.Number)
-                        Else
-                            If col.DataType.Equals(GetType(String)) Then
-                                InsertParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.VarChar)
-                            ElseIf col.DataType.Equals(GetType(DateTime)) Then
-                                InsertParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.DateTime)
+                            If col.DataType.Equals(GetType(Decimal)) OrElse _
+                               col.DataType.Equals(GetType(Short)) OrElse _
+                               col.DataType.Equals(GetType(Integer)) OrElse _
+                               col.DataType.Equals(GetType(Long)) OrElse _
+                               col.DataType.Equals(GetType(Double)) Then
+                                InsertParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.Number)
+                            Else
+                                If col.DataType.Equals(GetType(String)) Then
+                                    InsertParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.VarChar)
+                                ElseIf col.DataType.Equals(GetType(DateTime)) Then
+                                    InsertParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.DateTime)
+                                ElseIf col.DataType.Equals(GetType(Boolean)) Then
+                                    InsertParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.Number)
+                                ElseIf col.DataType.Equals(GetType(Byte())) Then
+                                    InsertParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.Blob)
+
+                                End If
+                            End If
+                            InsertParameters(i).Value = dr(col)
+
+                        End If
+
+                    Next
+                    i = i + 1
+                    InsertParameters(i) = New OracleParameter(paramStart + "param_out", OracleType.Number)
+                    InsertParameters(i).Direction = ParameterDirection.Output
+
+                    SQL = "INSERT INTO " + TableName + "(" + Mid(Fields, 2) + ") " + _
+                          "VALUES (" + Mid(Values, 2) + ") " + _
+                          "RETURNING " + PrimaryKeyName + " INTO " + paramStart + "param_out"
+
+                    'update primary key
+                    Me.ExecuteSQL(SQL, InsertParameters)
+                    ' Writes the key returned by the database into the row, so the caller's table
+                    ' holds it after the insert.
+                    Dim KeyReadOnly As Boolean = TB.Columns(PrimaryKeyName).ReadOnly
+                    TB.Columns(PrimaryKeyName).ReadOnly = False
+                    dr(PrimaryKeyName) = InsertParameters(i).Value
+                    TB.Columns(PrimaryKeyName).ReadOnly = KeyReadOnly
+
+                ElseIf Not OnlyDeleted AndAlso dr.RowState = DataRowState.Modified AndAlso PrimaryKeyName <> "" Then
+                    ' The array gives 101 slots, so at most 100 written columns fit. Slots left as
+                    ' Nothing are harmless because ExecuteSQL skips Nothing parameters. The key column
+                    ' always gets a parameter here, even though it is left out of SET, because the
+                    ' WHERE clause binds :key by the same name.
+                    Dim UpdateParameters(100) As OracleParameter
+                    Dim i As Integer = -1
+                    For Each col As DataColumn In TB.Columns
+                        AddField = True
+                        If col.ReadOnly Then AddField = False
+                        If AddField AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = col.ColumnName.ToLower AndAlso TypeOf dr(col) Is DBNull Then AddField = False
+
+                        If Not col.ReadOnly OrElse PrimaryKeyName.ToLower = col.ColumnName.ToLower Then
+
+                            If (PrimaryKeyName.ToLower <> col.ColumnName.ToLower) Then 'this field cannnot be changed!
+                                Fields = Fields + "," + col.ColumnName + "=" + paramStart + col.ColumnName
+                            End If
+                            i = i + 1
+
+                            If col.DataType.Equals(GetType(Decimal)) OrElse _
+                              col.DataType.Equals(GetType(Short)) OrElse _
+                              col.DataType.Equals(GetType(Integer)) OrElse _
+                              col.DataType.Equals(GetType(Long)) OrElse _
+                              col.DataType.Equals(GetType(Double)) Then
+                                UpdateParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.Number)
+
+                            Else
+                                If col.DataType.Equals(GetType(String)) Then
+                                    UpdateParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.VarChar)
+                                ElseIf col.DataType.Equals(GetType(DateTime)) Then
+                                    UpdateParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.DateTime)
+                                ElseIf col.DataType.Equals(GetType(Boolean)) Then
+                                    UpdateParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.Number)
+                                ElseIf col.DataType.Equals(GetType(Byte())) Then
+                                    UpdateParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.Blob)
+                                End If
 
                             End If
-                        End If
-                        InsertParameters(i).Value = dr(col)
 
-                    End If
-
-                Next
-                i = i + 1
-                InsertParameters(i) = New OracleParameter(paramStart + "param_out", OracleType.Number)
-                InsertParameters(i).Direction = ParameterDirection.Output
-
-                SQL = "INSERT INTO " + TableName + "(" + Mid(Fields, 2) + ") " + _
-                      "VALUES (" + Mid(Values, 2) + ") " + _
-                      "RETURNING " + PrimaryKeyName + " INTO " + paramStart + "param_out"
-
-                'update primary key
-                Me.ExecuteSQL(SQL, InsertParameters)
-                ' Writes the key returned by the database into the row, so the caller's table
-                ' holds it after the insert.
-                dr(PrimaryKeyName) = InsertParameters(i).Value
-
-            ElseIf Not OnlyDeleted AndAlso dr.RowState = DataRowState.Modified AndAlso PrimaryKeyName <> "" Then
-                ' The array gives 101 slots, so at most 100 written columns fit. Slots left as
-                ' Nothing are harmless because ExecuteSQL skips Nothing parameters. The key column
-                ' always gets a parameter here, even though it is left out of SET, because the
-                ' WHERE clause binds :key by the same name.
-                Dim UpdateParameters(100) As OracleParameter
-                Dim i As Integer = -1
-                For Each col As DataColumn In TB.Columns
-                    AddField = True
-                    If col.ReadOnly Then AddField = False
-                    If AddField AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = col.ColumnName.ToLower AndAlso TypeOf dr(col) Is DBNull Then AddField = False
-
-                    If Not col.ReadOnly Then
-
-                        If (PrimaryKeyName.ToLower <> col.ColumnName.ToLower) Then 'this field cannnot be changed!
-                            Fields = Fields + "," + col.ColumnName + "=" + paramStart + col.ColumnName
-                        End If
-                        i = i + 1
-
-                        If col.DataType.Equals(GetType(Decimal)) OrElse _
-                          col.DataType.Equals(GetType(Short)) OrElse _
-                          col.DataType.Equals(GetType(Integer)) OrElse _
-                          col.DataType.Equals(GetType(Long)) OrElse _
-                          col.DataType.Equals(GetType(Double)) Then
-                            UpdateParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.Number)
-
-                        Else
-                            If col.DataType.Equals(GetType(String)) Then
-                                UpdateParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.VarChar)
-                            ElseIf col.DataType.Equals(GetType(DateTime)) Then
-                                UpdateParameters(i) = New OracleParameter(paramStart + col.ColumnName, OracleType.DateTime)
-                            End If
+                            UpdateParameters(i).Value = dr(col)
 
                         End If
+                    Next
 
-                        UpdateParameters(i).Value = dr(col)
-
-                    End If
-                Next
-
-                SQL = "UPDATE " + TableName + " SET " + Mid(Fields, 2) + _
-                      " WHERE " + PrimaryKeyName + "=" + paramStart + PrimaryKeyName
-                Me.ExecuteSQL(SQL, UpdateParameters)
+                    SQL = "UPDATE " + TableName + " SET " + Mid(Fields, 2) + _
+                          " WHERE " + PrimaryKeyName + "=" + paramStart + PrimaryKeyName
+                    Me.ExecuteSQL(SQL, UpdateParameters)
 
 
-            ElseIf dr.RowState = DataRowState.Deleted AndAlso PrimaryKeyName <> "" AndAlso TypeOf (dr(PrimaryKeyName, DataRowVersion.Original)) IsNot DBNull Then
+                ElseIf dr.RowState = DataRowState.Deleted AndAlso PrimaryKeyName <> "" AndAlso TypeOf (dr(PrimaryKeyName, DataRowVersion.Original)) IsNot DBNull Then
 
-                Dim DeleteParameters(0) As OracleParameter
+                    Dim DeleteParameters(0) As OracleParameter
 
-                ' The key is bound as a number, so this delete path expects a numeric primary key.
-                DeleteParameters(0) = New OracleParameter(paramStart + PrimaryKeyName, OracleType.Number)
-                DeleteParameters(0).Value = dr(PrimaryKeyName, DataRowVersion.Original)
-                SQL = "DELETE FROM " + TableName + " WHERE " + PrimaryKeyName + "=" + paramStart + PrimaryKeyName
-                Me.ExecuteSQL(SQL, DeleteParameters)
-            End If
+                    ' The key is bound as a number, so this delete path expects a numeric primary key.
+                    DeleteParameters(0) = New OracleParameter(paramStart + PrimaryKeyName, OracleType.Number)
+                    DeleteParameters(0).Value = dr(PrimaryKeyName, DataRowVersion.Original)
+                    SQL = "DELETE FROM " + TableName + " WHERE " + PrimaryKeyName + "=" + paramStart + PrimaryKeyName
+                    Me.ExecuteSQL(SQL, DeleteParameters)
+                End If
 
-        Next
+            Next
+        Finally
+            For j As Integer = 0 To TB.Columns.Count - 1
+                TB.Columns(j).ReadOnly = OriginalReadOnly(j)
+            Next
+        End Try
 
         Return True
     End Function
@@ -774,8 +795,10 @@ Public Class OracleClientLayer
             End If
 
             If SourceString <> "" Then SourceString = "Data Source=(DESCRIPTION=" + SourceString + ");"
-            If Me.Username <> "" Then SourceString = SourceString + "User ID=" + Me.Username + ";"
-            If Me.Password <> "" Then SourceString = SourceString + "Password=" + Me.Password + ";"
+            Dim Login As New Common.DbConnectionStringBuilder()
+            If Me.Username <> "" Then Login("User ID") = Me.Username
+            If Me.Password <> "" Then Login("Password") = Me.Password
+            If Login.Count > 0 Then SourceString = SourceString + Login.ConnectionString + ";"
             Return SourceString
         End Function
     End Class
