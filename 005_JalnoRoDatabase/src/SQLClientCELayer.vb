@@ -121,20 +121,23 @@ Public Class SQLClientCELayer
         Dim tConnectionString As String
         Try
             tConnectionString = ""
+            Dim csb As New Common.DbConnectionStringBuilder()
 
             With tConnectionProperties
                 ' Empty parts are left out. Options is appended as is, so it must carry its own
                 ' "key=value;" pairs. For example, "a.sdf", "", "x", "" gives "Data
                 ' Source=a.sdf;Password=x;".
                 If .DataSource <> "" Then
-                    tConnectionString = tConnectionString & "Data Source=" & .DataSource & ";"
+                    csb("Data Source") = .DataSource
                 End If
                 If .Username <> "" Then
-                    tConnectionString = tConnectionString & "User ID=" & .Username & ";"
+                    csb("User ID") = .Username
                 End If
                 If .Password <> "" Then
-                    tConnectionString = tConnectionString & "Password=" & .Password & ";"
+                    csb("Password") = .Password
                 End If
+                tConnectionString = csb.ConnectionString
+                If tConnectionString <> "" Then tConnectionString &= ";"
                 tConnectionString = tConnectionString & .Options
             End With
             _ConnectionString = tConnectionString
@@ -390,9 +393,10 @@ Public Class SQLClientCELayer
 
         TraceSQL = SQL
 
-        Dim Cmd As New SqlCeCommand(SQL, _Connection, _Transaction)
-        Cmd.CommandTimeout = 0
-        Cmd.ExecuteNonQuery()
+        Using Cmd As New SqlCeCommand(SQL, _Connection, _Transaction)
+            Cmd.CommandTimeout = 0
+            Cmd.ExecuteNonQuery()
+        End Using
         Return True
     End Function
 
@@ -400,15 +404,16 @@ Public Class SQLClientCELayer
 
         TraceSQL = SQL
 
-        Dim Cmd As New SqlCeCommand(SQL, _Connection, _Transaction)
-        For Each Prm As SqlCeParameter In Parameters
-            If Not Prm Is Nothing Then
-                Cmd.Parameters.Add(Prm)
-            End If
-        Next
-        Cmd.CommandType = CommandType.Text
-        Cmd.CommandTimeout = 0
-        Cmd.ExecuteNonQuery()
+        Using Cmd As New SqlCeCommand(SQL, _Connection, _Transaction)
+            For Each Prm As SqlCeParameter In Parameters
+                If Not Prm Is Nothing Then
+                    Cmd.Parameters.Add(Prm)
+                End If
+            Next
+            Cmd.CommandType = CommandType.Text
+            Cmd.CommandTimeout = 0
+            Cmd.ExecuteNonQuery()
+        End Using
         Return True
 
     End Function
@@ -579,8 +584,8 @@ Public Class SQLClientCELayer
     ''' Writes the table's pending row changes back one statement per row, with no transaction of
     ''' its own, so a failure part way leaves earlier rows written unless the caller wrapped the
     ''' call in BeginTransaction. Row states are not reset here, so a second call writes the same
-    ''' rows again unless AcceptChanges is called in between. The ReadOnly flags set below stay on
-    ''' the caller's columns after the call.
+    ''' rows again unless AcceptChanges is called in between. The caller's ReadOnly flags are put
+    ''' back after the call.
     ''' </summary>
     Public Function UpdateDataTable(ByVal TableName As String, ByRef TB As DataTable, Optional ByVal PrimaryKeyName As String = "id", Optional ByVal ExcludedFields() As String = Nothing, Optional ByVal IncludedFields() As String = Nothing, Optional ByVal OnlyDeleted As Boolean = False) As Boolean
 
@@ -593,6 +598,11 @@ Public Class SQLClientCELayer
 
         ' Nothing to do counts as success.
         If (TableName = "" OrElse TB Is Nothing) Then Return True
+
+        Dim OriginalReadOnly(TB.Columns.Count - 1) As Boolean
+        For Each C As DataColumn In TB.Columns
+            OriginalReadOnly(C.Ordinal) = C.ReadOnly
+        Next
 
         'Isključena polja postavljam kao readonly
         If ExcludedFields IsNot Nothing AndAlso ExcludedFields.Length > 0 Then
@@ -622,112 +632,139 @@ Public Class SQLClientCELayer
             Next
         End If
 
-        For Each R As DataRow In TB.Rows
-            SQL = ""
-            SqlList = ""
-            SqlValues = ""
-            ' With OnlyDeleted set, added and modified rows are left untouched and only deletions
-            ' are written.
-            If OnlyDeleted = False AndAlso R.RowState = DataRowState.Added Then
-                'Dodavanje novog sloga u bazi
-                Dim Prms(100) As SqlCeParameter
-                Dim i As Integer = -1
-                For Each C As DataColumn In TB.Columns
-                    FieldProccessed = True
-                    If C.ReadOnly Then FieldProccessed = False
+        Try
+            For Each R As DataRow In TB.Rows
+                SQL = ""
+                SqlList = ""
+                SqlValues = ""
+                ' With OnlyDeleted set, added and modified rows are left untouched and only deletions
+                ' are written.
+                If OnlyDeleted = False AndAlso R.RowState = DataRowState.Added Then
+                    'Dodavanje novog sloga u bazi
+                    Dim Prms(100) As SqlCeParameter
+                    Dim i As Integer = -1
+                    For Each C As DataColumn In TB.Columns
+                        FieldProccessed = True
+                        If C.ReadOnly Then FieldProccessed = False
 
-                    ' A key column that is still DBNull is left out of the INSERT so the database
-                    ' can assign the identity.
-                    If FieldProccessed AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = C.ColumnName.ToLower AndAlso TypeOf (R(C)) Is DBNull Then
-                        FieldProccessed = False
-                    End If
-                    If FieldProccessed Then
-
-                        SqlList &= "," & C.ColumnName
-                        SqlValues &= "," & ParamInit & C.ColumnName
-
-                        i += 1
-                        ' All numeric column types are sent as Float. Only the types listed in
-                        ' this chain get a parameter.
-                        If C.DataType.Equals(GetType(Decimal)) OrElse C.DataType.Equals(GetType(Short)) OrElse C.DataType.Equals(GetType(Integer)) OrElse C.DataType.Equals(GetType(Long)) OrElse C.DataType.Equals(GetType(Double)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Float)
-                        ElseIf C.DataType.Equals(GetType(String)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.NVarChar)
-                        ElseIf C.DataType.Equals(GetType(Guid)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.UniqueIdentifier)
-                        ElseIf C.DataType.Equals(GetType(DateTime)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.DateTime)
-                        ElseIf C.DataType.Equals(GetType(Boolean)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Bit)
+                        ' A key column that is still DBNull is left out of the INSERT so the database
+                        ' can assign the identity.
+                        If FieldProccessed AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = C.ColumnName.ToLower AndAlso TypeOf (R(C)) Is DBNull Then
+                            FieldProccessed = False
                         End If
+                        If FieldProccessed Then
 
-                        Prms(i).Value = R(C)
+                            SqlList &= "," & C.ColumnName
+                            SqlValues &= "," & ParamInit & C.ColumnName
 
-                    End If
-                Next
+                            i += 1
+                            ' Decimal is sent as Decimal and Long as BigInt, the other numeric types
+                            ' as Float. Types not listed in this chain take their parameter type from
+                            ' the value.
+                            If C.DataType.Equals(GetType(Decimal)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Decimal)
+                            ElseIf C.DataType.Equals(GetType(Long)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.BigInt)
+                            ElseIf C.DataType.Equals(GetType(Short)) OrElse C.DataType.Equals(GetType(Integer)) OrElse C.DataType.Equals(GetType(Double)) OrElse C.DataType.Equals(GetType(Single)) OrElse C.DataType.Equals(GetType(Byte)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Float)
+                            ElseIf C.DataType.Equals(GetType(String)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.NVarChar)
+                            ElseIf C.DataType.Equals(GetType(Guid)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.UniqueIdentifier)
+                            ElseIf C.DataType.Equals(GetType(DateTime)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.DateTime)
+                            ElseIf C.DataType.Equals(GetType(Boolean)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Bit)
+                            ElseIf C.DataType.Equals(GetType(Byte())) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Image)
+                            Else
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, R(C))
+                            End If
 
-                SQL = "INSERT INTO " & TableName & "(" & Mid(SqlList, 2) & ") VALUES (" & Mid(SqlValues, 2) & ")"
+                            Prms(i).Value = R(C)
 
-                ExecuteSQL(SQL, Prms)
-
-                ' The new identity is copied into the row so the caller sees the key. @@IDENTITY
-                ' reflects the last insert on this connection, so no other insert may run in
-                ' between.
-                R(PrimaryKeyName) = GetIdentity()
-
-            ElseIf OnlyDeleted = False AndAlso R.RowState = DataRowState.Modified AndAlso PrimaryKeyName <> "" Then
-
-                Dim Prms(100) As SqlCeParameter
-                Dim i As Integer = -1
-                For Each C As DataColumn In TB.Columns
-                    FieldProccessed = True
-                    If C.ReadOnly Then FieldProccessed = False
-
-                    If FieldProccessed AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = C.ColumnName.ToLower AndAlso TypeOf (R(C)) Is DBNull Then
-                        FieldProccessed = False
-                    End If
-                    ' The key column is kept out of the SET list, but its parameter is still added
-                    ' so the WHERE clause below can match on it. The WHERE uses the row's current
-                    ' key value, not its original one.
-                    If C.ReadOnly = False Then
-                        If PrimaryKeyName.ToLower <> C.ColumnName.ToLower Then
-                            SqlList &= "," & C.ColumnName & "=" & ParamInit & C.ColumnName
                         End If
+                    Next
 
-                        i += 1
-                        If C.DataType.Equals(GetType(Decimal)) OrElse C.DataType.Equals(GetType(Short)) OrElse C.DataType.Equals(GetType(Integer)) OrElse C.DataType.Equals(GetType(Long)) OrElse C.DataType.Equals(GetType(Double)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Float)
-                        ElseIf C.DataType.Equals(GetType(String)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.NVarChar)
-                        ElseIf C.DataType.Equals(GetType(Guid)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.UniqueIdentifier)
-                        ElseIf C.DataType.Equals(GetType(DateTime)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.DateTime)
-                        ElseIf C.DataType.Equals(GetType(Boolean)) Then
-                            Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Bit)
-                        End If
-                        Prms(i).Value = R(C)
+                    SQL = "INSERT INTO " & TableName & "(" & Mid(SqlList, 2) & ") VALUES (" & Mid(SqlValues, 2) & ")"
 
+                    ExecuteSQL(SQL, Prms)
+
+                    ' When the key was left for the database to assign, the new identity is copied
+                    ' into the row so the caller sees the key. @@IDENTITY
+                    ' reflects the last insert on this connection, so no other insert may run in
+                    ' between.
+                    If PrimaryKeyName <> "" AndAlso TB.Columns.Contains(PrimaryKeyName) AndAlso Not TB.Columns(PrimaryKeyName).DataType.Equals(GetType(Guid)) AndAlso TypeOf (R(PrimaryKeyName)) Is DBNull Then
+                        TB.Columns(PrimaryKeyName).ReadOnly = False
+                        R(PrimaryKeyName) = GetIdentity()
                     End If
-                Next
 
-                SQL = "UPDATE " & TableName & " SET " & Mid(SqlList, 2) & " WHERE " & PrimaryKeyName & "=" & ParamInit & PrimaryKeyName
+                ElseIf OnlyDeleted = False AndAlso R.RowState = DataRowState.Modified AndAlso PrimaryKeyName <> "" Then
 
-                ExecuteSQL(SQL, Prms)
+                    Dim Prms(100) As SqlCeParameter
+                    Dim i As Integer = -1
+                    For Each C As DataColumn In TB.Columns
+                        FieldProccessed = True
+                        If C.ReadOnly Then FieldProccessed = False
 
-            ElseIf R.RowState = DataRowState.Deleted AndAlso PrimaryKeyName <> "" AndAlso Not TypeOf (R(PrimaryKeyName, DataRowVersion.Original)) Is DBNull Then
+                        If FieldProccessed AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = C.ColumnName.ToLower AndAlso TypeOf (R(C)) Is DBNull Then
+                            FieldProccessed = False
+                        End If
+                        ' The key column is kept out of the SET list, but its parameter is still added
+                        ' so the WHERE clause below can match on it. The WHERE uses the row's current
+                        ' key value, not its original one.
+                        If C.ReadOnly = False OrElse PrimaryKeyName.ToLower = C.ColumnName.ToLower Then
+                            If PrimaryKeyName.ToLower <> C.ColumnName.ToLower Then
+                                SqlList &= "," & C.ColumnName & "=" & ParamInit & C.ColumnName
+                            End If
 
-                Dim Prms(0) As SqlCeParameter
+                            i += 1
+                            If C.DataType.Equals(GetType(Decimal)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Decimal)
+                            ElseIf C.DataType.Equals(GetType(Long)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.BigInt)
+                            ElseIf C.DataType.Equals(GetType(Short)) OrElse C.DataType.Equals(GetType(Integer)) OrElse C.DataType.Equals(GetType(Double)) OrElse C.DataType.Equals(GetType(Single)) OrElse C.DataType.Equals(GetType(Byte)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Float)
+                            ElseIf C.DataType.Equals(GetType(String)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.NVarChar)
+                            ElseIf C.DataType.Equals(GetType(Guid)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.UniqueIdentifier)
+                            ElseIf C.DataType.Equals(GetType(DateTime)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.DateTime)
+                            ElseIf C.DataType.Equals(GetType(Boolean)) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Bit)
+                            ElseIf C.DataType.Equals(GetType(Byte())) Then
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, SqlDbType.Image)
+                            Else
+                                Prms(i) = New SqlCeParameter(ParamInit & C.ColumnName, R(C))
+                            End If
+                            Prms(i).Value = R(C)
 
-                ' The key is sent as BigInt, so the delete path expects an integer key.
-                Prms(0) = New SqlCeParameter(ParamInit & PrimaryKeyName, SqlDbType.BigInt)
-                Prms(0).Value = R(PrimaryKeyName, DataRowVersion.Original)
+                        End If
+                    Next
 
-                SQL = "DELETE FROM " & TableName & " WHERE " & PrimaryKeyName & "=" & ParamInit & PrimaryKeyName
-                ExecuteSQL(SQL, Prms)
-            End If
+                    SQL = "UPDATE " & TableName & " SET " & Mid(SqlList, 2) & " WHERE " & PrimaryKeyName & "=" & ParamInit & PrimaryKeyName
 
-        Next
+                    ExecuteSQL(SQL, Prms)
+
+                ElseIf R.RowState = DataRowState.Deleted AndAlso PrimaryKeyName <> "" AndAlso Not TypeOf (R(PrimaryKeyName, DataRowVersion.Original)) Is DBNull Then
+
+                    Dim Prms(0) As SqlCeParameter
+
+                    ' The key is sent as BigInt, so the delete path expects an integer key.
+                    Prms(0) = New SqlCeParameter(ParamInit & PrimaryKeyName, SqlDbType.BigInt)
+                    Prms(0).Value = R(PrimaryKeyName, DataRowVersion.Original)
+
+                    SQL = "DELETE FROM " & TableName & " WHERE " & PrimaryKeyName & "=" & ParamInit & PrimaryKeyName
+                    ExecuteSQL(SQL, Prms)
+                End If
+
+            Next
+        Finally
+            For Each C As DataColumn In TB.Columns
+                C.ReadOnly = OriginalReadOnly(C.Ordinal)
+            Next
+        End Try
         Return True
     End Function
 
