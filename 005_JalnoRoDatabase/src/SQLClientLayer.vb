@@ -115,23 +115,28 @@ Public Class SQLClientLayer
     Public Function Connect(ByVal tConnectionProperties As ConnectionProperties) As Boolean
         Try
             Dim str As String = ""
+            Dim csb As New SqlConnectionStringBuilder()
             With tConnectionProperties
                 ' Only non-empty parts are added, and Options is appended as given, so it must
                 ' already be in "key=value;" form. For example, ("srv", "u", "p", "Initial
                 ' Catalog=X;") gives "Data Source=srv;User ID=u;Password=p;Initial Catalog=X;".
                 ' Provider is not used.
                 If .DataSource <> "" Then
-                    str &= "Data Source=" & .DataSource & ";"
+                    csb.DataSource = .DataSource
                 End If
 
                 If .Username <> "" Then
-                    str &= "User ID=" & .Username & ";"
+                    csb.UserID = .Username
                 End If
 
                 If .Password <> "" Then
-                    str &= "Password=" & .Password & ";"
+                    csb.Password = .Password
                 End If
 
+                str = csb.ConnectionString
+                If str <> "" Then
+                    str &= ";"
+                End If
                 str &= .Options
             End With
 
@@ -236,7 +241,7 @@ Public Class SQLClientLayer
     End Sub
 
     Public Function CreateDataAdapter() As SqlDataAdapter
-        Return New SqlDataAdapter("", _Connection)
+        Return New SqlDataAdapter(CreateCommand())
     End Function
 
 
@@ -554,8 +559,13 @@ Public Class SQLClientLayer
 
         Dim bContinue As Boolean = True
 
+        Dim OriginalReadOnly(TB.Columns.Count - 1) As Boolean
+        For Each C As DataColumn In TB.Columns
+            OriginalReadOnly(C.Ordinal) = C.ReadOnly
+        Next
+
         ' Column names are matched case-insensitively. The ReadOnly flags are set on the caller's
-        ' table and remain set after this call returns.
+        ' table and put back when this call returns.
         If Not ExcludedFields Is Nothing AndAlso ExcludedFields.Length > 0 Then
             For Each Column As DataColumn In TB.Columns
                 For Each key As String In ExcludedFields
@@ -586,138 +596,157 @@ Public Class SQLClientLayer
 
         ' Row states are never accepted here. Rows keep their Added, Modified or Deleted state, so
         ' a second call writes the same rows again.
-        For Each dr As DataRow In TB.Rows
-            SQL = ""
-            ColumnNames = ""
-            ColumnValues = ""
+        Try
+            For Each dr As DataRow In TB.Rows
+                SQL = ""
+                ColumnNames = ""
+                ColumnValues = ""
 
 
-            ' With OnlyDeleted set, only the delete branch can run. Inserts and updates are
-            ' skipped.
-            If Not OnlyDeleted AndAlso dr.RowState = DataRowState.Added Then
-                ' Slots that are never filled stay Nothing, and ExecuteSQL adds only entries that
-                ' are not Nothing, so the array is passed whole without trimming.
-                Dim cmdp(100) As SqlParameter
-                Dim i As Integer = -1
-                For Each Column As DataColumn In TB.Columns
-                    bContinue = True
+                ' With OnlyDeleted set, only the delete branch can run. Inserts and updates are
+                ' skipped.
+                If Not OnlyDeleted AndAlso dr.RowState = DataRowState.Added Then
+                    ' Slots that are never filled stay Nothing, and ExecuteSQL adds only entries that
+                    ' are not Nothing, so the array is passed whole without trimming.
+                    Dim cmdp(100) As SqlParameter
+                    Dim i As Integer = -1
+                    For Each Column As DataColumn In TB.Columns
+                        bContinue = True
 
-                    If Column.ReadOnly Then bContinue = False
+                        If Column.ReadOnly Then bContinue = False
 
-                    ' A key column still holding DBNull is left out of the INSERT so the database
-                    ' can generate the key.
-                    If bContinue AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = Column.ColumnName.ToLower AndAlso TypeOf dr(Column) Is DBNull Then
-                        bContinue = False
-                    End If
-
-                    If bContinue Then
-                        ColumnNames &= "," & Column.ColumnName
-                        ColumnValues &= "," & ParameterPrefix & Column.ColumnName
-
-                        i += 1
-                        ' Every numeric type, whether integer, Decimal or Double, is sent as
-                        ' SqlDbType.Float.
-                        If Column.DataType.Equals(GetType(Decimal)) OrElse _
-                        Column.DataType.Equals(GetType(Int16)) OrElse _
-                        Column.DataType.Equals(GetType(Int32)) OrElse _
-                        Column.DataType.Equals(GetType(Int64)) OrElse _
-                        Column.DataType.Equals(GetType(Double)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Float)
-                        ElseIf Column.DataType.Equals(GetType(String)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.VarChar)
-                        ElseIf Column.DataType.Equals(GetType(Guid)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.UniqueIdentifier)
-                        ElseIf Column.DataType.Equals(GetType(DateTime)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.DateTime)
-                        ElseIf Column.DataType.Equals(GetType(Boolean)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Bit)
-                        End If
-                        cmdp(i).Value = dr(Column)
-                    End If
-                Next
-
-                ' This must stay the last slot filled, because the key write-back below reads
-                ' cmdp(i).
-                i += 1
-                cmdp(i) = New SqlParameter(ParameterPrefix & "param_out", SqlDbType.BigInt)
-                cmdp(i).Direction = ParameterDirection.Output
-
-                ' The INSERT and the SELECT run in one batch, so SCOPE_IDENTITY() sees the
-                ' identity made by this INSERT. Mid(..., 2) strips the leading comma, e.g.
-                ' ",name,qty" becomes "name,qty".
-                SQL = "INSERT INTO " & TableName & "(" & Mid(ColumnNames, 2) & ") " & _
-                "VALUES (" & Mid(ColumnValues, 2) & ") " & _
-                "SELECT " & ParameterPrefix & "param_out=SCOPE_IDENTITY()"
-
-                ExecuteSQL(SQL, cmdp)
-
-                ' The output parameter sits right after the last column parameter (see the
-                ' increment above), so cmdp(i) here is @param_out. This writes the new key back
-                ' into the caller's row. If the table has no identity column, SCOPE_IDENTITY()
-                ' yields NULL and the key becomes DBNull.
-                dr(PrimaryKeyName) = cmdp(i).Value
-
-
-            ElseIf Not OnlyDeleted AndAlso dr.RowState = DataRowState.Modified AndAlso PrimaryKeyName <> "" Then
-                Dim cmdp(100) As SqlParameter
-                Dim i As Integer = -1
-                For Each Column As DataColumn In TB.Columns
-                    bContinue = True
-
-                    If Column.ReadOnly Then bContinue = False
-
-                    If bContinue AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = Column.ColumnName.ToLower AndAlso TypeOf dr(Column) Is DBNull Then
-                        bContinue = False
-                    End If
-
-                    ' The key column is kept out of the SET list but still gets a parameter,
-                    ' because the WHERE clause binds @key. The key column must therefore stay
-                    ' writable: not in ExcludedFields, and listed in IncludedFields when that is
-                    ' given.
-                    If Not Column.ReadOnly Then
-                        If PrimaryKeyName.ToLower <> Column.ColumnName.ToLower Then
-                            ColumnNames &= "," & Column.ColumnName & "=" & ParameterPrefix & Column.ColumnName
+                        ' A key column still holding DBNull is left out of the INSERT so the database
+                        ' can generate the key.
+                        If bContinue AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = Column.ColumnName.ToLower AndAlso TypeOf dr(Column) Is DBNull Then
+                            bContinue = False
                         End If
 
-                        i += 1
-                        If Column.DataType.Equals(GetType(Decimal)) OrElse _
-                                Column.DataType.Equals(GetType(Int16)) OrElse _
-                                Column.DataType.Equals(GetType(Int32)) OrElse _
-                                Column.DataType.Equals(GetType(Int64)) OrElse _
-                                Column.DataType.Equals(GetType(Double)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Float)
-                        ElseIf Column.DataType.Equals(GetType(String)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.VarChar)
-                        ElseIf Column.DataType.Equals(GetType(Guid)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.UniqueIdentifier)
-                        ElseIf Column.DataType.Equals(GetType(DateTime)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.DateTime)
-                        ElseIf Column.DataType.Equals(GetType(Boolean)) Then
-                            cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Bit)
+                        If bContinue Then
+                            ColumnNames &= "," & Column.ColumnName
+                            ColumnValues &= "," & ParameterPrefix & Column.ColumnName
+
+                            i += 1
+                            ' Decimal is sent as SqlDbType.Decimal and Int64 as SqlDbType.BigInt. The
+                            ' other numeric types (Int16, Int32, Double) are sent as SqlDbType.Float.
+                            If Column.DataType.Equals(GetType(Decimal)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Decimal)
+                            ElseIf Column.DataType.Equals(GetType(Int64)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.BigInt)
+                            ElseIf Column.DataType.Equals(GetType(Int16)) OrElse _
+                            Column.DataType.Equals(GetType(Int32)) OrElse _
+                            Column.DataType.Equals(GetType(Double)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Float)
+                            ElseIf Column.DataType.Equals(GetType(String)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.NVarChar)
+                            ElseIf Column.DataType.Equals(GetType(Guid)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.UniqueIdentifier)
+                            ElseIf Column.DataType.Equals(GetType(DateTime)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.DateTime)
+                            ElseIf Column.DataType.Equals(GetType(Boolean)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Bit)
+                            ElseIf Column.DataType.Equals(GetType(Byte())) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.VarBinary)
+                            Else
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, dr(Column))
+                            End If
+                            cmdp(i).Value = dr(Column)
                         End If
-                        cmdp(i).Value = dr(Column)
-                    End If
-                Next
+                    Next
 
-                SQL = "UPDATE " & TableName & " " & _
-                "SET " & Mid(ColumnNames, 2) & " " & _
-                "WHERE " & PrimaryKeyName & "=" & ParameterPrefix & PrimaryKeyName
+                    ' This must stay the last slot filled, because the key write-back below reads
+                    ' cmdp(i).
+                    i += 1
+                    cmdp(i) = New SqlParameter(ParameterPrefix & "param_out", SqlDbType.BigInt)
+                    cmdp(i).Direction = ParameterDirection.Output
 
-                ExecuteSQL(SQL, cmdp)
+                    ' The INSERT and the SELECT run in one batch, so SCOPE_IDENTITY() sees the
+                    ' identity made by this INSERT. Mid(..., 2) strips the leading comma, e.g.
+                    ' ",name,qty" becomes "name,qty".
+                    SQL = "INSERT INTO " & TableName & "(" & Mid(ColumnNames, 2) & ") " & _
+                    "VALUES (" & Mid(ColumnValues, 2) & ") " & _
+                    "SELECT " & ParameterPrefix & "param_out=SCOPE_IDENTITY()"
 
-            ElseIf dr.RowState = DataRowState.Deleted AndAlso PrimaryKeyName <> "" AndAlso Not TypeOf dr(PrimaryKeyName, DataRowVersion.Original) Is DBNull Then
-                Dim cmdp(0) As SqlParameter
-                ' The key is always sent as BigInt here, so this branch expects an integer key
-                ' column.
-                cmdp(0) = New SqlParameter(ParameterPrefix & PrimaryKeyName, SqlDbType.BigInt)
-                cmdp(0).Value = dr(PrimaryKeyName, DataRowVersion.Original)
+                    ExecuteSQL(SQL, cmdp)
 
-                SQL = "DELETE FROM " & TableName & " " & _
-                "WHERE " & PrimaryKeyName & "=" & ParameterPrefix & PrimaryKeyName
+                    ' The output parameter sits right after the last column parameter (see the
+                    ' increment above), so cmdp(i) here is @param_out. This writes the new key back
+                    ' into the caller's row. If the table has no identity column, SCOPE_IDENTITY()
+                    ' yields NULL and the key becomes DBNull.
+                    Dim KeyReadOnly As Boolean = TB.Columns(PrimaryKeyName).ReadOnly
+                    TB.Columns(PrimaryKeyName).ReadOnly = False
+                    dr(PrimaryKeyName) = cmdp(i).Value
+                    TB.Columns(PrimaryKeyName).ReadOnly = KeyReadOnly
 
-                ExecuteSQL(SQL, cmdp)
-            End If
-        Next
+
+                ElseIf Not OnlyDeleted AndAlso dr.RowState = DataRowState.Modified AndAlso PrimaryKeyName <> "" Then
+                    Dim cmdp(100) As SqlParameter
+                    Dim i As Integer = -1
+                    For Each Column As DataColumn In TB.Columns
+                        bContinue = True
+
+                        If Column.ReadOnly Then bContinue = False
+
+                        If bContinue AndAlso PrimaryKeyName <> "" AndAlso PrimaryKeyName.ToLower = Column.ColumnName.ToLower AndAlso TypeOf dr(Column) Is DBNull Then
+                            bContinue = False
+                        End If
+
+                        ' The key column is kept out of the SET list but still gets a parameter,
+                        ' because the WHERE clause binds @key, also when it is read-only.
+                        If Not Column.ReadOnly OrElse PrimaryKeyName.ToLower = Column.ColumnName.ToLower Then
+                            If PrimaryKeyName.ToLower <> Column.ColumnName.ToLower Then
+                                ColumnNames &= "," & Column.ColumnName & "=" & ParameterPrefix & Column.ColumnName
+                            End If
+
+                            i += 1
+                            If Column.DataType.Equals(GetType(Decimal)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Decimal)
+                            ElseIf Column.DataType.Equals(GetType(Int64)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.BigInt)
+                            ElseIf Column.DataType.Equals(GetType(Int16)) OrElse _
+                                    Column.DataType.Equals(GetType(Int32)) OrElse _
+                                    Column.DataType.Equals(GetType(Double)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Float)
+                            ElseIf Column.DataType.Equals(GetType(String)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.NVarChar)
+                            ElseIf Column.DataType.Equals(GetType(Guid)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.UniqueIdentifier)
+                            ElseIf Column.DataType.Equals(GetType(DateTime)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.DateTime)
+                            ElseIf Column.DataType.Equals(GetType(Boolean)) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.Bit)
+                            ElseIf Column.DataType.Equals(GetType(Byte())) Then
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, SqlDbType.VarBinary)
+                            Else
+                                cmdp(i) = New SqlParameter(ParameterPrefix & Column.ColumnName, dr(Column))
+                            End If
+                            cmdp(i).Value = dr(Column)
+                        End If
+                    Next
+
+                    SQL = "UPDATE " & TableName & " " & _
+                    "SET " & Mid(ColumnNames, 2) & " " & _
+                    "WHERE " & PrimaryKeyName & "=" & ParameterPrefix & PrimaryKeyName
+
+                    ExecuteSQL(SQL, cmdp)
+
+                ElseIf dr.RowState = DataRowState.Deleted AndAlso PrimaryKeyName <> "" AndAlso Not TypeOf dr(PrimaryKeyName, DataRowVersion.Original) Is DBNull Then
+                    Dim cmdp(0) As SqlParameter
+                    ' The key is always sent as BigInt here, so this branch expects an integer key
+                    ' column.
+                    cmdp(0) = New SqlParameter(ParameterPrefix & PrimaryKeyName, SqlDbType.BigInt)
+                    cmdp(0).Value = dr(PrimaryKeyName, DataRowVersion.Original)
+
+                    SQL = "DELETE FROM " & TableName & " " & _
+                    "WHERE " & PrimaryKeyName & "=" & ParameterPrefix & PrimaryKeyName
+
+                    ExecuteSQL(SQL, cmdp)
+                End If
+            Next
+        Finally
+            For Each C As DataColumn In TB.Columns
+                C.ReadOnly = OriginalReadOnly(C.Ordinal)
+            Next
+        End Try
 
         Return True
     End Function
