@@ -538,6 +538,7 @@ Public Class TransactionManager
         If TransactionManagerPropertyForm.ShowDialog() = DialogResult.OK Then
             cs.OnComponentChanged(SelComponent, Nothing, Nothing, Nothing)
         End If
+        TransactionManagerPropertyForm.Dispose()
     End Sub
 #End Region
 
@@ -1049,6 +1050,7 @@ Public Class TransactionManager
                 hColumns.Add(cntrl, cname)
             End If
         Next
+        If HasOne = 0 Then Exit Sub
         SelectCommand = SelectQuery.ToString
         ' Drops the comma left after the last alias, so "a AS sn_expr1,b AS sn_expr2," ends as "a
         ' AS sn_expr1,b AS sn_expr2".
@@ -1190,16 +1192,16 @@ Public Class TransactionManager
             End If
 
             If Common.DatabaseType = DatabaseLayer.eDatabaseType.SQLSERVER Then
-                _tmSQLAD.InsertCommand = New SqlCommand(InsertQuery)
+                _tmSQLAD.InsertCommand = New SqlCommand(InsertQuery, CType(Common.GetConnection, SqlConnection))
                 _tmSQLAD.InsertCommand.CommandType = System.Data.CommandType.Text
             ElseIf Common.DatabaseType = DatabaseLayer.eDatabaseType.SQLSERVERCE Then
-                _tmSQLCEAD.InsertCommand = New SqlCeCommand(InsertQuery)
+                _tmSQLCEAD.InsertCommand = New SqlCeCommand(InsertQuery, CType(Common.GetConnection, SqlCeConnection))
                 _tmSQLCEAD.InsertCommand.CommandType = System.Data.CommandType.Text
             ElseIf Common.DatabaseType = DatabaseLayer.eDatabaseType.ACCESS Then
-                _tmACCAD.InsertCommand = New System.Data.OleDb.OleDbCommand(InsertQuery)
+                _tmACCAD.InsertCommand = New System.Data.OleDb.OleDbCommand(InsertQuery, CType(Common.GetConnection, System.Data.OleDb.OleDbConnection))
                 _tmACCAD.InsertCommand.CommandType = System.Data.CommandType.Text
             Else
-                _tmORAAD.InsertCommand = New OracleClient.OracleCommand(InsertQuery)
+                _tmORAAD.InsertCommand = New OracleClient.OracleCommand(InsertQuery, CType(Common.GetConnection, OracleClient.OracleConnection))
                 _tmORAAD.InsertCommand.CommandType = System.Data.CommandType.Text
             End If
 
@@ -1286,13 +1288,13 @@ Public Class TransactionManager
             End If
 
             If Common.DatabaseType = DatabaseLayer.eDatabaseType.SQLSERVER Then
-                _tmSQLAD.UpdateCommand = New SqlCommand(UpdateQuery)
+                _tmSQLAD.UpdateCommand = New SqlCommand(UpdateQuery, CType(Common.GetConnection, SqlConnection))
             ElseIf Common.DatabaseType = DatabaseLayer.eDatabaseType.SQLSERVERCE Then
-                _tmSQLCEAD.UpdateCommand = New SqlCeCommand(UpdateQuery)
+                _tmSQLCEAD.UpdateCommand = New SqlCeCommand(UpdateQuery, CType(Common.GetConnection, SqlCeConnection))
             ElseIf Common.DatabaseType = DatabaseLayer.eDatabaseType.ACCESS Then
-                _tmACCAD.UpdateCommand = New System.Data.OleDb.OleDbCommand(UpdateQuery)
+                _tmACCAD.UpdateCommand = New System.Data.OleDb.OleDbCommand(UpdateQuery, CType(Common.GetConnection, System.Data.OleDb.OleDbConnection))
             Else
-                _tmORAAD.UpdateCommand = New OracleClient.OracleCommand(UpdateQuery)
+                _tmORAAD.UpdateCommand = New OracleClient.OracleCommand(UpdateQuery, CType(Common.GetConnection, OracleClient.OracleConnection))
             End If
 
             nUpdateParameter = -1
@@ -1421,7 +1423,10 @@ Public Class TransactionManager
             ElseIf st = "SYSTEM.STRING" Then
                 Return Types.DatabaseLayerDBType.VARCHAR
 
-            ElseIf st = "SYSTEM.ARRAY" OrElse st = "SYSTEM.BYTE" Then
+            ElseIf st = "SYSTEM.BYTE" Then
+                Return Types.DatabaseLayerDBType.NUMBER
+
+            ElseIf st = "SYSTEM.ARRAY" OrElse st = "SYSTEM.BYTE[]" Then
                 Return Types.DatabaseLayerDBType.BINARY
 
             ElseIf st = "SYSTEM.BOOLEAN" Then
