@@ -518,7 +518,7 @@ Public Module Functions
             If Truncate Then
                 Return ("TO_DATE('" & Format(DateValue(tDate), "dd.MM.yyyy") & "','dd.mm.yyyy')")    'dd.mm.yyyy hh24:mi:ss
             Else
-                Return ("TO_DATE('" & Format(DateValue(tDate), "dd.MM.yyyy HH:mm:ss") & "','dd.mm.yyyy hh24:mi:ss')")    'dd.mm.yyyy hh24:mi:ss
+                Return ("TO_DATE('" & Format(CDate(tDate), "dd.MM.yyyy HH:mm:ss") & "','dd.mm.yyyy hh24:mi:ss')")    'dd.mm.yyyy hh24:mi:ss
             End If
         Else
             Return ("NULL")
@@ -850,7 +850,7 @@ Public Module Functions
         Dim r As Long, g As Long, b As Long
 
         GetRBGFromCLRREF(tColor, r, g, b)
-        Return (Drawing.Color.FromArgb(RGB(r, g, b)))
+        Return (Drawing.Color.FromArgb(CInt(r), CInt(g), CInt(b)))
     End Function
 
 #End Region
@@ -1195,7 +1195,7 @@ Public Module Functions
                 If UCase(tCol.DataPropertyName) = UCase(tProperty) Then
                     ' Equals also compares types, so a cell holding an Integer 5 does not
                     ' match a Long 5 or the string "5".
-                    If (tRow.Cells(tCol.Index).Value.Equals(tValue)) Then
+                    If (Object.Equals(tRow.Cells(tCol.Index).Value, tValue)) Then
                         bFound = True
                         Exit For
                     End If
@@ -1321,7 +1321,7 @@ Public Module Functions
         ' Strings stays Nothing, not an empty array, when there are no rows.
         For Each tRow As DataGridViewRow In array
             ReDim Preserve Strings(i)
-            Strings(i) = GetDataGridViewCellValue(tRow, tProperty).ToString
+            Strings(i) = Convert.ToString(GetDataGridViewCellValue(tRow, tProperty))
             i = i + 1
         Next
 
@@ -1433,6 +1433,7 @@ Public Module Functions
                 For Each obj In Coll
                     If (List.Items(index).Equals(obj)) Then
                         List.Items.RemoveAt(index)
+                        Exit For
                     End If
                 Next
             Next
@@ -2102,21 +2103,29 @@ Public Module Functions
         Dim oMsg As New Net.Mail.MailMessage(eMailFrom, eMailTo, Subject, Body)
         Dim tAttachment As Net.Mail.Attachment = Nothing
 
-        oMsg.IsBodyHtml = IsBodyHTML
+        Try
+            oMsg.IsBodyHtml = IsBodyHTML
 
-        If (Attachment IsNot Nothing) Then
-            For Each tFile As String In Attachment
-                tAttachment = New System.Net.Mail.Attachment(tFile)
-                oMsg.Attachments.Add(tAttachment)
-            Next
-        End If
+            If (Attachment IsNot Nothing) Then
+                For Each tFile As String In Attachment
+                    tAttachment = New System.Net.Mail.Attachment(tFile)
+                    oMsg.Attachments.Add(tAttachment)
+                Next
+            End If
 
-        Dim oSmtpClient As New System.Net.Mail.SmtpClient(eMailServer)
+            Dim oSmtpClient As New System.Net.Mail.SmtpClient(eMailServer)
 
-        ' The message is sent as the current Windows user. The method either returns True or
-        ' throws; it never returns False.
-        oSmtpClient.Credentials = System.Net.CredentialCache.DefaultNetworkCredentials
-        oSmtpClient.Send(oMsg)
+            Try
+                ' The message is sent as the current Windows user. The method either returns True or
+                ' throws; it never returns False.
+                oSmtpClient.Credentials = System.Net.CredentialCache.DefaultNetworkCredentials
+                oSmtpClient.Send(oMsg)
+            Finally
+                oSmtpClient.Dispose()
+            End Try
+        Finally
+            oMsg.Dispose()
+        End Try
 
         Return True
     End Function
