@@ -630,9 +630,9 @@ Module Functions
         Dim xml As XmlDocument = New XmlDocument
         Dim sResourceName As String = _
             System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".Strings.xml"
-        Dim oStream As Stream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(sResourceName)
-
-        xml.Load(oStream)
+        Using oStream As Stream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(sResourceName)
+            xml.Load(oStream)
+        End Using
 
         Variables.LanguageStringTable = New DataTable
         Dim Row As DataRow = Nothing

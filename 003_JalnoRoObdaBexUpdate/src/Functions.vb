@@ -16,6 +16,7 @@ Module Functions
 
         sr = Assembly.GetExecutingAssembly.GetManifestResourceStream(rd)
         xd.Load(sr)
+        sr.Close()
 
         LanguageStringTable = New DataTable
         NewR = Nothing : id = 0
