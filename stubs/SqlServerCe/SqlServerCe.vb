@@ -758,13 +758,10 @@ Namespace System.Data.SqlServerCe
             Return New SqlCeRowUpdatingEventArgs(dataRow, command, statementType, tableMapping)
         End Function
 
-        ''' <summary>A command given without a connection runs on the select command's connection and
-        ''' inside its open transaction.</summary>
+        ''' <summary>A command given without a transaction runs inside its connection's open
+        ''' transaction.</summary>
         Protected Overrides Sub OnRowUpdating(ByVal value As RowUpdatingEventArgs)
             Dim cmd = TryCast(value.Command, SqlCeCommand)
-            If cmd IsNot Nothing AndAlso cmd.Connection Is Nothing AndAlso SelectCommand IsNot Nothing Then
-                cmd.Connection = SelectCommand.Connection
-            End If
             If cmd IsNot Nothing AndAlso cmd.Transaction Is Nothing AndAlso cmd.Connection IsNot Nothing Then
                 cmd.Transaction = cmd.Connection.CurrentTransaction
             End If
