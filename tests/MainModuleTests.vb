@@ -162,6 +162,14 @@ Public Class MainModuleTests
         main.pb_obracun_rekalkuliraj.PerformClick()
         Assert.Equal(146.97D, CDec(main.ObracunKamata.EditValue))
         Assert.Equal(1346.97D, CDec(main.ObracunDug.EditValue))
+
+        ' An empty simulation date counts as today, for the payment as for the end of the calculation.
+        main.simulacija_datum.DateTime = Now.Date
+        main.pb_obracun_rekalkuliraj.PerformClick()
+        Dim toToday = CDec(main.ObracunKamata.EditValue)
+        main.simulacija_datum.EditValue = Nothing
+        main.pb_obracun_rekalkuliraj.PerformClick()
+        Assert.Equal(toToday, CDec(main.ObracunKamata.EditValue))
         Assert.DoesNotContain("frmErrorMessage", seen)
     End Sub
 
@@ -206,6 +214,14 @@ Public Class MainModuleTests
         Assert.Equal(0, AlneFen.Variables.Common.GetRowCount("interest_obracun_glava"))
         Assert.Equal(0, AlneFen.Variables.Common.GetRowCount("interest_obracun_stavka"))
         Assert.DoesNotContain("frmErrorMessage", seen)
+
+        ' A calculation that another user has deleted meanwhile is not opened: the error is shown and the list stays.
+        EnterCalculation(main, rates, "Treći dužnik")
+        main.pb_obracun_spremi.PerformClick()
+        AlneFen.Variables.Common.ExecuteSQL("DELETE FROM interest_obracun_glava")
+        WithDialogs(Closing(seen), Sub() main.OpenItem())
+        Assert.Contains("frmErrorMessage", seen)
+        Assert.True(main.PanelLista.Visible)
     End Sub
 
     <Fact>
@@ -601,6 +617,13 @@ Public Class MainModuleTests
         WithDialogs(Sub(f) SaveAs(f, marked), Sub() main.pb_export_html.PerformClick())
         Assert.Contains("NEREGISTRIRANA VERZIJA PROGRAMA", IO.File.ReadAllText(marked))
         AlneFen.Functions.EvaluationLicense = False
+
+        ' With the calculation date left empty the report is still made.
+        main.Datum.EditValue = Nothing
+        Dim undated = IO.Path.Combine(DataFolder, "obracun-bez-datuma.htm")
+        WithDialogs(Sub(f) If f.GetType().Name = "frmErrorMessage" Then Closing(seen)(f) Else SaveAs(f, undated),
+                    Sub() main.pb_export_html.PerformClick())
+        Assert.Contains("<td>39,54</td>", IO.File.ReadAllText(undated))
         Assert.DoesNotContain("frmErrorMessage", seen)
     End Sub
 
