@@ -69,6 +69,18 @@ Public Class DatabaseLayerTests
         tb.Rows(0).Delete()
         Db.UpdateDataTable("Interest_zatvaranje", tb)
         Assert.Equal("Kamata", Db.GetDataTable("SELECT naziv FROM Interest_zatvaranje").Rows(0)(0))
+
+        ' OnlyDeleted writes deletions only. Excluded columns, the key among them, are left out of the statements
+        ' and stay writable for the caller, and a new row still gets its key.
+        tb.AcceptChanges()
+        tb.Rows(0)("naziv") = "Kamate"
+        Db.UpdateDataTable("Interest_zatvaranje", tb, "id", Nothing, Nothing, True)
+        Assert.Equal("Kamata", Db.GetSingleValue("Interest_zatvaranje", "naziv", "2"))
+        Dim third = tb.Rows.Add(DBNull.Value, "Trošak", 4, True)
+        Db.UpdateDataTable("Interest_zatvaranje", tb, "id", {"id", "active"})
+        Assert.Equal("Kamate", Db.GetSingleValue("Interest_zatvaranje", "naziv", "2"))
+        Assert.Equal(3L, third("id"))
+        tb.Rows(0)("active") = False
     End Sub
 
     <Fact>
