@@ -15,7 +15,7 @@ dotnet build Interest.sln -nologo -v q
 # CommonApplicationData under Mono is /usr/share.
 data="/usr/share/JalnoRo Software/ObdaBex/INT"
 mkdir -p "$data"
-cp 001_AlneFen/src/bin/Debug/net48/*.dll "$data/"
+cp AlneFen/bin/Debug/net48/*.dll "$data/"
 if ! { [ -f "$pidfile" ] && kill -0 "$(cat "$pidfile")" 2>/dev/null; }; then
   mono stubs/DataService/bin/Debug/net48/DataServiceStandIn.exe "$port" stubs/DataService/data > /tmp/interest-dataservice.log 2>&1 &
   echo $! > "$pidfile"
@@ -23,4 +23,4 @@ if ! { [ -f "$pidfile" ] && kill -0 "$(cat "$pidfile")" 2>/dev/null; }; then
 fi
 # Mono places a LoadFrom path joined with "\" in the folder above, so the libraries of the main module are
 # also found through MONO_PATH.
-MONO_PATH="$data" MONO_IOMAP=all mono 002_Interest/src/bin/Debug/net48/Interest.exe "DATASERVICE=http://127.0.0.1:$port/DataService.asmx"
+MONO_PATH="$data" MONO_IOMAP=all mono Interest/bin/Debug/net48/Interest.exe "DATASERVICE=http://127.0.0.1:$port/DataService.asmx"

@@ -13,7 +13,7 @@ Public Class LauncherProcessTests
         Dim data = Global.Interest.Functions.ApplicationDataPath
         Dim repo = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
         IO.Directory.CreateDirectory(data)
-        For Each dll In IO.Directory.GetFiles(IO.Path.Combine(repo, "001_AlneFen", "src", "bin", "Debug", "net48"), "*.dll")
+        For Each dll In IO.Directory.GetFiles(IO.Path.Combine(repo, "AlneFen", "bin", "Debug", "net48"), "*.dll")
             IO.File.Copy(dll, IO.Path.Combine(data, IO.Path.GetFileName(dll)), True)
         Next
         Dim db = IO.Path.Combine(data, "AlneFenData.sdf")
@@ -28,7 +28,7 @@ Public Class LauncherProcessTests
         listener.Start()
         Dim asked = listener.BeginGetContext(Nothing, Nothing)
 
-        Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(repo, "002_Interest", "src", "bin", "Debug", "net48", "Interest.exe") & """ DATASERVICE=http://127.0.0.1:" & port & "/DataService.asmx") With {.UseShellExecute = False}
+        Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(repo, "Interest", "bin", "Debug", "net48", "Interest.exe") & """ DATASERVICE=http://127.0.0.1:" & port & "/DataService.asmx") With {.UseShellExecute = False}
         start.EnvironmentVariables("MONO_IOMAP") = "all"
         start.EnvironmentVariables("MONO_PATH") = data
         Dim launcher = Process.Start(start)
