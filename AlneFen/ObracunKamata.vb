@@ -186,10 +186,10 @@ Public Class ObracunKamata
                         DatumDo = DateValue("31.12." & GodinaNula)
                     End If
                     KamList = KamateZaRazdoblje(DatumOd, DatumDo)
-                    ' With no rate on or before the start date, this returns only the rows built
-                    ' so far. Later years and later debts get no rows.
+                    ' With no rate on or before the start date, this year gets no rows. Later years
+                    ' and later debts still do.
                     If KamList Is Nothing Then 'nema kamate u razdoblju
-                        Return ObracunKamateTB
+                        Continue For
                     End If
                     brojac = 0
                     Dim i As Integer
@@ -312,10 +312,10 @@ Public Class ObracunKamata
                                 Select Case kam.Oznaka
                                     Case eOznaka.GODISNJA
                                         brojdana = DateDiff(DateInterval.Day, DatumOd, DatumDo) + 1
-                                        ' Same formula as the conformal yearly case, but the
-                                        ' principal is not increased, so every segment uses the
-                                        ' debt's original amount.
-                                        KamSum = Math.Round(((1 + (kam.Stopa / 100)) ^ (brojdana / brojdanaGodina) - 1) * Glavnica, 2)
+                                        ' The day share of the yearly rate, as in the simple
+                                        ' yearly case. The principal is not increased, so every
+                                        ' segment uses the debt's original amount.
+                                        KamSum = Math.Round(kam.Stopa / 100 * (brojdana / brojdanaGodina) * Glavnica, 2)
                                         AddObracun(za_id, Interval, za_opis, DatumOd, DatumDo, brojdana, Glavnica, KamSum, kam)
                                         KamatSum += KamSum
                                     Case eOznaka.MJESECNA
@@ -383,8 +383,7 @@ Public Class ObracunKamata
         Dim KamColl As New Collection
         Dim d As DateTime = DateValue("01.01.1960")
         Dim k As ObracunKamata.Kamata = Nothing
-        ' The loops below read Rows in table order, not view order, so later rates are added in
-        ' the order they appear in the table.
+        ' The second loop reads the rows sorted by date, so later rates are added in date order.
         KamatnaLista.DefaultView.Sort = "datum asc"
         For Each row As DataRow In KamatnaLista.Rows
             ' Keeps the latest date on or before DatumOd, whatever the row order. Dates on or
@@ -398,7 +397,7 @@ Public Class ObracunKamata
         'prvu dodaj ar
         KamColl.Add(k)
         'pa onda surečem ostale
-        For Each row As DataRow In KamatnaLista.Rows
+        For Each row As DataRow In KamatnaLista.Select("", "datum asc")
             ' Only rates dated after the starting rate begin new segments. A rate with the same
             ' date as the starting rate is left out.
             If row("datum") > k.Datum AndAlso row("datum") <= DatumDo Then

@@ -349,7 +349,7 @@ Public Class MainModuleTests
         setup.Close()
 
         ' A calculation on the imported table: 1000 from 1.1.2024, proportional yearly 7.75% to 30.6. (182 of 366
-        ' days) and 11.5% to 31.12. (184 days): 1000 * (1.0775^(182/366) - 1) + 1000 * (1.115^(184/366) - 1).
+        ' days) and 11.5% to 31.12. (184 days): 1000 * 0.0775 * 182/366 + 1000 * 0.115 * 184/366.
         Dim seen As New List(Of String)
         Dim main = OpenMainForm(seen)
         main.NewItem()
@@ -358,7 +358,7 @@ Public Class MainModuleTests
         main.Datum.DateTime = #12/31/2024#
         main.simulacija_datum.DateTime = #12/31/2024#
         AddPrincipal(main, "Račun", #1/1/2024#, 1000D)
-        Assert.Equal(37.82D + 56.25D, CDec(main.ObracunKamata.EditValue))
+        Assert.Equal(38.54D + 57.81D, CDec(main.ObracunKamata.EditValue))
         Assert.DoesNotContain("frmErrorMessage", seen)
     End Sub
 

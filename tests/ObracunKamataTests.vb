@@ -53,8 +53,8 @@ Public Class ObracunKamataTests
         ' 1000 * (1.1^(183/366) - 1) = 48.81, then 1048.81 * (1.2^(183/366) - 1) = 100.10.
         Assert.Equal({48.81D, 100.1D}, Sums(Engine(rates, #1/1/2020#, #12/31/2020#)))
         rates(0, 3) = "P" : rates(1, 3) = "P"
-        ' 1000 * (1.2^(183/366) - 1) = 95.45.
-        Assert.Equal({48.81D, 95.45D}, Sums(Engine(rates, #1/1/2020#, #12/31/2020#)))
+        ' Proportional takes the day share of the yearly rate: 1000 * 0.1 * 183/366, then 1000 * 0.2 * 183/366.
+        Assert.Equal({50D, 100D}, Sums(Engine(rates, #1/1/2020#, #12/31/2020#)))
     End Sub
 
     <Fact>
@@ -65,6 +65,9 @@ Public Class ObracunKamataTests
         Assert.Equal({28, 31}, rows.Select(Function(r) CInt(r("dana"))))
         Assert.Equal({7.67D, 16.99D}, rows.Select(Function(r) CDec(r("kamata"))))
         Assert.Equal(24.66D, e.GetKamataSum())
+        ' Rates stored out of date order are taken in date order: 10% for 1.-14.2., 15% for 15.-28.2., 20% for March.
+        Dim unordered = Engine({{#1/1/2021#, 10D, "G", "J"}, {#3/1/2021#, 20D, "G", "J"}, {#2/15/2021#, 15D, "G", "J"}}, #2/1/2021#, #3/31/2021#)
+        Assert.Equal({3.84D, 5.75D, 16.99D}, Sums(unordered))
         ' December of the leap year 2020 counts 31/366, January 2021 counts 31/365.
         Assert.Equal({8.47D, 8.49D}, Sums(Engine({{#1/1/2020#, 10D, "G", "J"}}, #12/1/2020#, #1/31/2021#)))
     End Sub
@@ -74,6 +77,10 @@ Public Class ObracunKamataTests
         Dim e = Engine({{#6/1/2021#, 10D, "G", "J"}}, #1/1/2021#, #12/31/2021#)
         Assert.Empty(e.GetKamata().Rows)
         Assert.Equal(0D, e.GetKamataSum())
+        ' Only that year is left out: the next year and a later debt still get their interest.
+        e.DugovnaLista.Rows(0)("datum_do") = #12/31/2022#
+        e.AddKamataStructureRow("2", #1/1/2022#, #12/31/2022#, 500D, 0D, "Račun 2")
+        Assert.Equal({100D, 50D}, Sums(e))
     End Sub
 
     <Fact>
