@@ -1159,7 +1159,7 @@ Public Module Functions
                 tColumn.ValueType = GetType(Double)
                 tColumn.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
-            Case ColumnType.Date
+            Case ColumnType.Date, ColumnType.Color
                 tColumn = New DataGridViewTextBoxColumn
 
             Case ColumnType.Button

@@ -54,6 +54,16 @@ Public Class FunctionsTests
     End Sub
 
     <Fact>
+    Public Sub AddDataGridViewColumnAddsAColumnOfEveryType()
+        Using dg As New DataGridView
+            For Each kind As ColumnType In [Enum].GetValues(GetType(ColumnType))
+                Assert.Equal("boja", AddDataGridViewColumn(dg, "Boja", "boja", 40, kind).DataPropertyName)
+            Next
+            Assert.Equal(6, dg.Columns.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CompressedBytesComeBackWhole()
         Dim data(9999) As Byte
         For i = 0 To data.Length - 1
