@@ -777,7 +777,7 @@ Public Class DatabaseLayer
             End If
 
             'prevod sql funkci z oracle na SQL
-            SQL = SQL.Replace("NVL", "ISNULL").Replace("nvl", "isnull").Replace("SYSDATE", "GETDATE()").Replace("sysdate", "getdate()").Replace("||", "+")
+            SQL = SQL.Replace("NVL", "ISNULL").Replace("nvl", "isnull").Replace("SYSDATE", "NOW()").Replace("sysdate", "now()").Replace("||", "+")
         End If
 
     End Sub
